@@ -1,0 +1,67 @@
+Partial Class zokuseihensyu
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Radio面材９ As System.Windows.Forms.RadioButton
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents Radio面材７ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio面材６ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio面材５ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio面材４ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio面材３ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio面材２ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio面材８ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio面材１ As System.Windows.Forms.RadioButton
+    Friend WithEvents Button設定 As System.Windows.Forms.Button
+    Friend WithEvents Button終了 As System.Windows.Forms.Button
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+
+    Friend WithEvents Group壁番号 As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio壁複仕様20 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio壁複仕様19 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio壁複仕様18 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio壁複仕様17 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio壁複仕様16 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio壁複仕様15 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio壁複仕様14 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio壁複仕様13 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio壁複仕様12 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio壁複仕様11 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio壁複仕様10 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio壁複仕様09 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio壁複仕様08 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio壁複仕様07 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio壁複仕様06 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio壁複仕様05 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio壁複仕様04 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio壁複仕様03 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio壁複仕様02 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio壁複仕様01 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio壁複仕様T As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio壁複仕様S As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio壁複仕様R As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio壁複仕様Q As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio壁複仕様P As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio壁複仕様O As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio壁複仕様N As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio壁複仕様M As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio壁複仕様L As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio壁複仕様K As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio壁複仕様J As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio壁複仕様I As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio壁複仕様H As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio壁複仕様G As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio壁複仕様F As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio壁複仕様E As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio壁複仕様D As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio壁複仕様C As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio壁複仕様B As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio壁複仕様A As System.Windows.Forms.RadioButton
+    Friend WithEvents Panel耐震Con As System.Windows.Forms.Panel
+    Friend WithEvents Button耐震Ｃｏｎクリア As System.Windows.Forms.Button
+    Friend WithEvents Button耐震Ｃｏｎ不明 As System.Windows.Forms.Button
+    Friend WithEvents Label耐震Ｃｏｎ合計 As System.Windows.Forms.Label
+    Friend WithEvents Label270 As System.Windows.Forms.Label
+    Friend WithEvents Label耐震Ｃｏｎ3 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,54 @@
+Partial Class maincad
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents 耐力壁全削除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 単柱全削除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator18 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 表示座標範囲外削除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 表示座標範囲線削除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 室名リストの修正ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 補助線表示ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 部屋名表示ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator27 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator30 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 一般表示ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 一般バックデータ表示ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents バックデータ表示ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator31 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 床入力時柱壁表示ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 床入力時塗床表示ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 表示座標範囲線表示ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 建物外周３ｍ線表示ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ヘルプToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents バージョン情報ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusLabel2 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusLabel3 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusLabel4 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStrip概要 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStrip１階 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStrip２階 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStrip３階 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Panel座標面積 As System.Windows.Forms.Panel
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents Label壁量Ｙ As System.Windows.Forms.Label
+    Friend WithEvents Label壁量Ｘ As System.Windows.Forms.Label
+    Friend WithEvents LabelＹ座標D As System.Windows.Forms.Label
+    Friend WithEvents LabelＸ座標D As System.Windows.Forms.Label
+    Friend WithEvents LabelＹ座標 As System.Windows.Forms.Label
+    Friend WithEvents LabelＸ座標 As System.Windows.Forms.Label
+    Friend WithEvents Label壁量Ｙ題 As System.Windows.Forms.Label
+    Friend WithEvents Label壁量Ｘ題 As System.Windows.Forms.Label
+    Friend WithEvents LabelＹ座標D題 As System.Windows.Forms.Label
+    Friend WithEvents LabelＸ座標D題 As System.Windows.Forms.Label
+    Friend WithEvents LabelＹ座標題 As System.Windows.Forms.Label
+    Friend WithEvents LabelＸ座標題 As System.Windows.Forms.Label
+    Friend WithEvents List室名一覧 As System.Windows.Forms.ListBox
+    Friend WithEvents ToolStripSeparator40 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Panel入力状態 As System.Windows.Forms.Panel
+    Friend WithEvents RadioButton線上点 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton直角点 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton中点 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton交点 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton端点 As System.Windows.Forms.RadioButton
+End Class

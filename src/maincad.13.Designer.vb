@@ -1,0 +1,54 @@
+Partial Class maincad
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents RadioButtonフリー As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonグリッド As System.Windows.Forms.RadioButton
+    Friend WithEvents Panelグリッド分割 As System.Windows.Forms.Panel
+    Friend WithEvents RadioButton６分割 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton４分割 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton３分割 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton２分割 As System.Windows.Forms.RadioButton
+    Friend WithEvents Panel上下階枠 As System.Windows.Forms.Panel
+    Friend WithEvents RadioButton上階 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton当階 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton下階 As System.Windows.Forms.RadioButton
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents Panel設計概要 As System.Windows.Forms.Panel
+    Friend WithEvents TabPage3 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage4 As System.Windows.Forms.TabPage
+    Friend WithEvents GroupBox18 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox14 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox13 As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio非常に重い建物 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio重い建物 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio軽い建物 As System.Windows.Forms.RadioButton
+    Friend WithEvents Check非木造割増 As System.Windows.Forms.CheckBox
+    Friend WithEvents Radio３階建 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio２階建 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio平家建 As System.Windows.Forms.RadioButton
+    Friend WithEvents Text１間寸法 As System.Windows.Forms.TextBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Panel属性移動 As System.Windows.Forms.Panel
+    Friend WithEvents Button属性移動設定 As System.Windows.Forms.Button
+    Friend WithEvents Label98 As System.Windows.Forms.Label
+    Friend WithEvents Label97 As System.Windows.Forms.Label
+    Friend WithEvents Text属性移動Ｙ As System.Windows.Forms.TextBox
+    Friend WithEvents Text属性移動Ｘ As System.Windows.Forms.TextBox
+    Friend WithEvents Panel部屋名編集 As System.Windows.Forms.Panel
+    Friend WithEvents Button部屋名編集戻る As System.Windows.Forms.Button
+    Friend WithEvents Button部屋名編集設定 As System.Windows.Forms.Button
+    Friend WithEvents Text部屋名編集 As System.Windows.Forms.TextBox
+    Friend WithEvents Label99 As System.Windows.Forms.Label
+    Friend WithEvents Panel進捗 As System.Windows.Forms.Panel
+    Friend WithEvents ProgressBar進捗 As System.Windows.Forms.ProgressBar
+    Friend WithEvents Label進捗 As System.Windows.Forms.Label
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents Timer2 As System.Windows.Forms.Timer
+    Friend WithEvents ListBox3 As System.Windows.Forms.ListBox
+    Friend WithEvents ListBox2 As System.Windows.Forms.ListBox
+    Friend WithEvents ListBox4 As System.Windows.Forms.ListBox
+    Friend WithEvents main_bord As System.Windows.Forms.PictureBox
+    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
+End Class

@@ -1,0 +1,57 @@
+Partial Class maincad
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ShapeContainer9 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Friend WithEvents LineShape150 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents LineShape151 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents LineShape152 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents LineShape153 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents LineShape154 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents LineShape155 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents LineShape156 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents LineShape157 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents LineShape158 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents LineShape159 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents RadioButton壁20 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton壁19 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton壁18 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton壁17 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton壁16 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton壁15 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton壁14 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton壁13 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton壁12 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton壁11 As System.Windows.Forms.RadioButton
+    Friend WithEvents Button壁表示切替 As System.Windows.Forms.Button
+    Friend WithEvents RadioButton制震壁 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton垂れ壁 As System.Windows.Forms.RadioButton
+    Friend WithEvents Label349 As System.Windows.Forms.Label
+    Friend WithEvents Label348 As System.Windows.Forms.Label
+    Friend WithEvents Label347 As System.Windows.Forms.Label
+    Friend WithEvents Label346 As System.Windows.Forms.Label
+    Friend WithEvents Label345 As System.Windows.Forms.Label
+    Friend WithEvents Label344 As System.Windows.Forms.Label
+    Friend WithEvents 床外周ライン表示ToolStripMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 垂壁全削除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Check劣化点数３ As System.Windows.Forms.CheckBox
+    Friend WithEvents Check劣化１０以上３ As System.Windows.Forms.CheckBox
+    Friend WithEvents Check劣化１０未満３ As System.Windows.Forms.CheckBox
+    Friend WithEvents Label評点X As System.Windows.Forms.Label
+    Friend WithEvents Label評点Y As System.Windows.Forms.Label
+    Friend WithEvents Label評点表Y As System.Windows.Forms.Label
+    Friend WithEvents Label評点表X As System.Windows.Forms.Label
+    Friend WithEvents RadioButton垂腰壁 As System.Windows.Forms.RadioButton
+    Friend WithEvents Label301 As System.Windows.Forms.Label
+    Friend WithEvents 環境設定削除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Check劣化１０未満１２ As System.Windows.Forms.CheckBox
+    Friend WithEvents Check劣化１０未満８ As System.Windows.Forms.CheckBox
+    Friend WithEvents Check劣化１０未満７ As System.Windows.Forms.CheckBox
+    Friend WithEvents Check劣化１０未満６ As System.Windows.Forms.CheckBox
+    Friend WithEvents ListBox6 As System.Windows.Forms.ListBox
+    Friend WithEvents ListBox5 As System.Windows.Forms.ListBox
+    Friend WithEvents 開くToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GroupBox16 As System.Windows.Forms.GroupBox
+    Friend WithEvents Button診断者保存 As System.Windows.Forms.Button
+    Friend WithEvents Button診断者読込 As System.Windows.Forms.Button
+    Friend WithEvents Text診断者電話 As System.Windows.Forms.TextBox
+End Class

@@ -1,0 +1,52 @@
+Partial Class maincad
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Text診断者連絡先 As System.Windows.Forms.TextBox
+    Friend WithEvents Text診断者所属 As System.Windows.Forms.TextBox
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Text診断者名前 As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox20 As System.Windows.Forms.GroupBox
+    Friend WithEvents Text講習番号 As System.Windows.Forms.TextBox
+    Friend WithEvents Text公共団体 As System.Windows.Forms.TextBox
+    Friend WithEvents Radio講習会3 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio講習会2 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio講習会1 As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox11 As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio補強計算 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio現況診断 As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox15 As System.Windows.Forms.GroupBox
+    Friend WithEvents Text依頼者 As System.Windows.Forms.TextBox
+    Friend WithEvents Text所在地 As System.Windows.Forms.TextBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Text建物名称 As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox12 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Combo築年数 As System.Windows.Forms.ComboBox
+    Friend WithEvents Text築年 As System.Windows.Forms.TextBox
+    Friend WithEvents Radio築10年以上 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio築10年未満 As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox9 As System.Windows.Forms.GroupBox
+    Friend WithEvents Text地盤割増係数 As System.Windows.Forms.TextBox
+    Friend WithEvents Radio地盤割増2 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio地盤割増1 As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox8 As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio柱120以上 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio柱120未満 As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox7 As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio基礎3 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio基礎2 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio基礎1 As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Group形状割増2 As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio形状２階100 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio形状２階113 As System.Windows.Forms.RadioButton
+    Friend WithEvents Group形状割増1 As System.Windows.Forms.GroupBox
+End Class

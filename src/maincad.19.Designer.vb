@@ -1,0 +1,50 @@
+Partial Class maincad
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Radio形状１階100 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio形状１階113 As System.Windows.Forms.RadioButton
+    Friend WithEvents Text地域係数他 As System.Windows.Forms.TextBox
+    Friend WithEvents Radio地域係数他 As System.Windows.Forms.RadioButton
+    Friend WithEvents Combo壁仕様 As System.Windows.Forms.ComboBox
+    Friend WithEvents Combo屋根仕様 As System.Windows.Forms.ComboBox
+    Friend WithEvents GroupBox22 As System.Windows.Forms.GroupBox
+    Friend WithEvents ButtonWEE保存 As System.Windows.Forms.Button
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents TextVER3 As System.Windows.Forms.TextBox
+    Friend WithEvents TextVER2 As System.Windows.Forms.TextBox
+    Friend WithEvents TextVER1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents Label講習番号 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents WEEデータ出力ToolStripMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Label45 As System.Windows.Forms.Label
+    Friend WithEvents Label43 As System.Windows.Forms.Label
+    Friend WithEvents Label49 As System.Windows.Forms.Label
+    Friend WithEvents Radio基礎無筋３ As System.Windows.Forms.RadioButton
+    Friend WithEvents LineShape1 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents 外周ライン削除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GroupBox10 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label53 As System.Windows.Forms.Label
+    Friend WithEvents Label50 As System.Windows.Forms.Label
+    Friend WithEvents Text調査年月日3 As System.Windows.Forms.TextBox
+    Friend WithEvents Text調査年月日2 As System.Windows.Forms.TextBox
+    Friend WithEvents Text調査年月日1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label52 As System.Windows.Forms.Label
+    Friend WithEvents RadioButton三角編集 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton計測 As System.Windows.Forms.RadioButton
+    Friend WithEvents Panel計測 As System.Windows.Forms.Panel
+    Friend WithEvents Label計測表示 As System.Windows.Forms.Label
+    Friend WithEvents Label55 As System.Windows.Forms.Label
+    Friend WithEvents Label54 As System.Windows.Forms.Label
+    Friend WithEvents フォルダ変更ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents デフォルトフォルダToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 退避フォルダToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RadioButton選択2 As System.Windows.Forms.RadioButton
+    Friend WithEvents フォルダクリップToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 原点自動移動ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 原点自動移動するToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 前に戻す３ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Labelオフセット As System.Windows.Forms.Label
+    Friend WithEvents Text属性移動座標Ｙ As System.Windows.Forms.TextBox
+End Class

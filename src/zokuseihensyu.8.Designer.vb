@@ -1,0 +1,56 @@
+Partial Class zokuseihensyu
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label耐震Ｃｏｎ2 As System.Windows.Forms.Label
+    Friend WithEvents Label耐震Ｃｏｎ1 As System.Windows.Forms.Label
+    Friend WithEvents Label264 As System.Windows.Forms.Label
+    Friend WithEvents Label265 As System.Windows.Forms.Label
+    Friend WithEvents Label266 As System.Windows.Forms.Label
+    Friend WithEvents Combo耐震Ｃｏｎ3 As System.Windows.Forms.ComboBox
+    Friend WithEvents Combo耐震Ｃｏｎ2 As System.Windows.Forms.ComboBox
+    Friend WithEvents Combo耐震Ｃｏｎ1 As System.Windows.Forms.ComboBox
+    Friend WithEvents Group劣化程度 As System.Windows.Forms.GroupBox
+    Friend WithEvents Check劣変改修 As System.Windows.Forms.CheckBox
+    Friend WithEvents Radio劣変3 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio劣変2 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio劣変1 As System.Windows.Forms.RadioButton
+    Friend WithEvents Group開口低減 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio開口種2 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio開口種1 As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio開口幅4 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio開口幅3 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio開口幅2 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio開口幅1 As System.Windows.Forms.RadioButton
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label火打面積 As System.Windows.Forms.Label
+    Friend WithEvents Radio火打無 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio火打23 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio火打20 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio火打19 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio火打18 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio火打17 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio火打22 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio火打21 As System.Windows.Forms.RadioButton
+    Friend WithEvents Group接合部仕様 As System.Windows.Forms.GroupBox
+    Friend WithEvents Check接仕変改修 As System.Windows.Forms.CheckBox
+    Friend WithEvents Radio接仕変4 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio接仕変3 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio接仕変2 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio接仕変1 As System.Windows.Forms.RadioButton
+    Friend WithEvents Group基礎仕様 As System.Windows.Forms.GroupBox
+    Friend WithEvents Check基仕変改修 As System.Windows.Forms.CheckBox
+    Friend WithEvents Radio基仕変3 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio基仕変2 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio基仕変1 As System.Windows.Forms.RadioButton
+    Friend WithEvents Group独立柱 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox13 As System.Windows.Forms.GroupBox
+    Friend WithEvents Group垂壁ＹＬ As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio垂壁LY2 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio垂壁LY1 As System.Windows.Forms.RadioButton
+    Friend WithEvents Group垂壁Ｙ As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio垂壁厚Y3 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio垂壁厚Y2 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio垂壁厚Y1 As System.Windows.Forms.RadioButton
+End Class

@@ -1,0 +1,57 @@
+Partial Class zokuseihensyu
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents GroupBox10 As System.Windows.Forms.GroupBox
+    Friend WithEvents Group垂壁ＸＬ As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio垂壁LX2 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio垂壁LX1 As System.Windows.Forms.RadioButton
+    Friend WithEvents Group垂壁Ｘ As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio垂壁厚X3 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio垂壁厚X2 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio垂壁厚X1 As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox9 As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio柱材質3 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio柱材質2 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio柱材質1 As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox8 As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio柱小径6 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio柱小径5 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio柱小径2 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio柱小径4 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio柱小径1 As System.Windows.Forms.RadioButton
+    Friend WithEvents Group制震金具 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label制震金具 As System.Windows.Forms.Label
+    Friend WithEvents Button制震金具 As System.Windows.Forms.Button
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Text制震金具4 As System.Windows.Forms.TextBox
+    Friend WithEvents Text制震金具3 As System.Windows.Forms.TextBox
+    Friend WithEvents Text制震金具2 As System.Windows.Forms.TextBox
+    Friend WithEvents Text制震金具1 As System.Windows.Forms.TextBox
+    Friend WithEvents Combo制震金具 As System.Windows.Forms.ComboBox
+    Friend WithEvents Radio柱小径3 As System.Windows.Forms.RadioButton
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents Radio垂壁厚Y6 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio垂壁厚Y5 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio垂壁厚Y4 As System.Windows.Forms.RadioButton
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents Radio垂壁厚X6 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio垂壁厚X5 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio垂壁厚X4 As System.Windows.Forms.RadioButton
+    Friend WithEvents Group垂腰壁 As System.Windows.Forms.GroupBox
+    Friend WithEvents Group垂腰壁X As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio垂腰壁X3 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio垂腰壁X2 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio垂腰壁X1 As System.Windows.Forms.RadioButton
+    Friend WithEvents Group垂腰壁Y As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio垂腰壁Y3 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio垂腰壁Y2 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio垂腰壁Y1 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio火打25 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio火打24 As System.Windows.Forms.RadioButton
+    Friend WithEvents Group壁内法高 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents Text壁内法高 As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+End Class
