@@ -18,6 +18,7 @@ Partial Public Class maincad
         Dim II As Integer
         Dim I As Integer
         Dim WorkChk As Integer
+        Dim WW, HH As Integer
         Dim dx, dy, l As Object
         Dim Buf As String
         Dim buf2 As String

@@ -665,7 +665,7 @@ KABESTI:
                         CadData(LineCount, 27) = -1
                         CadData(LineCount, 13) = 0
                     Else
-                        CadData(LineCount, 27) = Left(ZokuseiData(0), InStr(ZokuseiData(0), " ") - 1)
+                        CadData(LineCount, 27) = Microsoft.VisualBasic.Left(ZokuseiData(0), InStr(ZokuseiData(0), " ") - 1)
                         If Val(CadData(LineCount, 27)) = 60 Then
                             CadData(LineCount, 13) = Val(ZokuseiData(10))
                         Else
@@ -677,7 +677,7 @@ KABESTI:
                         CadData(LineCount, 28) = -1
                         CadData(LineCount, 14) = 0
                     Else
-                        CadData(LineCount, 28) = Left(ZokuseiData(1), InStr(ZokuseiData(1), " ") - 1)
+                        CadData(LineCount, 28) = Microsoft.VisualBasic.Left(ZokuseiData(1), InStr(ZokuseiData(1), " ") - 1)
                         If Val(CadData(LineCount, 28)) = 60 Then
                             CadData(LineCount, 14) = Val(ZokuseiData(11))
                         Else
@@ -689,7 +689,7 @@ KABESTI:
                         CadData(LineCount, 29) = -1
                         CadData(LineCount, 15) = 0
                     Else
-                        CadData(LineCount, 29) = Left(ZokuseiData(2), InStr(ZokuseiData(2), " ") - 1)
+                        CadData(LineCount, 29) = Microsoft.VisualBasic.Left(ZokuseiData(2), InStr(ZokuseiData(2), " ") - 1)
                         If Val(CadData(LineCount, 29)) = 60 Then
                             CadData(LineCount, 15) = Val(ZokuseiData(12))
                         Else

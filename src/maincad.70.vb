@@ -12,6 +12,8 @@ Partial Public Class maincad
         Dim SF As System.Drawing.StringFormat
         Dim Text_Size As SizeF
         Dim wMaxWidth(3) As Object
+        Dim G1 As Graphics
+        Dim GridX_Min, GridX_Max, GridY_Min, GridY_Max, X1 As Integer
 
         ' Any runtime error here skips to the next statement, so a failure in one drawing step
         ' does not stop the later layers from being drawn.
@@ -36,6 +38,7 @@ Partial Public Class maincad
 
         'Graphicsオブジェクトを作成する
         G1 = System.Drawing.Graphics.FromImage(main_bord.Image)
+        Me.g = G1
 
         '文字列をアンチエイリアスにする
         G1.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAlias

@@ -12,6 +12,11 @@ Imports Microsoft.VisualBasic.PowerPacks
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
+    ' CadData columns and codes read by the DXF labels below, as the writers store them.
+    Private Const P_Code As Integer = 0, X1 As Integer = 1, Y1 As Integer = 2, X2 As Integer = 3, Y2 As Integer = 4
+    Private Const nm As Integer = 5, MMKaiNo As Integer = 8, Heyaban As Integer = 9, WariKu As Integer = 14
+    Private Const Kaku4 As Integer = 2, ARCHICAD As Integer = 0
+
     '垂壁・腰壁のサイン表示
     Private Sub TareKosiHyojiDXF()
         ' Writes one DXF TEXT entity labelling wall KabeNumber, with placement and rotation chosen

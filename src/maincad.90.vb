@@ -24,7 +24,7 @@ Partial Public Class maincad
                     ' code is compared as text with the part of each item before its first space.
                     ' Every item must therefore start with its code followed by a space. If no
                     ' item matches, the combo keeps the text left from the previous wall.
-                    If (Trim(Str(CadData(WorkLine, 27))) = Left(zokuseihensyu.Combo耐震Ｃｏｎ1.Items(i).ToString, InStr(zokuseihensyu.Combo耐震Ｃｏｎ1.Items(i).ToString, " ") - 1)) Then
+                    If (Trim(Str(CadData(WorkLine, 27))) = Microsoft.VisualBasic.Left(zokuseihensyu.Combo耐震Ｃｏｎ1.Items(i).ToString, InStr(zokuseihensyu.Combo耐震Ｃｏｎ1.Items(i).ToString, " ") - 1)) Then
                         zokuseihensyu.Combo耐震Ｃｏｎ1.Text = zokuseihensyu.Combo耐震Ｃｏｎ1.Items(i).ToString
                         Exit For
                     End If
@@ -59,7 +59,7 @@ Partial Public Class maincad
                 zokuseihensyu.Text耐力2.Visible = False
             Else
                 For i As Integer = 0 To zokuseihensyu.Combo耐震Ｃｏｎ2.Items.Count - 1
-                    If (Trim(Str(CadData(WorkLine, 28))) = Left(zokuseihensyu.Combo耐震Ｃｏｎ2.Items(i).ToString, InStr(zokuseihensyu.Combo耐震Ｃｏｎ2.Items(i).ToString, " ") - 1)) Then
+                    If (Trim(Str(CadData(WorkLine, 28))) = Microsoft.VisualBasic.Left(zokuseihensyu.Combo耐震Ｃｏｎ2.Items(i).ToString, InStr(zokuseihensyu.Combo耐震Ｃｏｎ2.Items(i).ToString, " ") - 1)) Then
                         zokuseihensyu.Combo耐震Ｃｏｎ2.Text = zokuseihensyu.Combo耐震Ｃｏｎ2.Items(i).ToString
                         Exit For
                     End If
@@ -91,7 +91,7 @@ Partial Public Class maincad
                 zokuseihensyu.Text耐力3.Visible = False
             Else
                 For i As Integer = 0 To zokuseihensyu.Combo耐震Ｃｏｎ3.Items.Count - 1
-                    If (Trim(Str(CadData(WorkLine, 29))) = Left(zokuseihensyu.Combo耐震Ｃｏｎ3.Items(i).ToString, InStr(zokuseihensyu.Combo耐震Ｃｏｎ3.Items(i).ToString, " ") - 1)) Then
+                    If (Trim(Str(CadData(WorkLine, 29))) = Microsoft.VisualBasic.Left(zokuseihensyu.Combo耐震Ｃｏｎ3.Items(i).ToString, InStr(zokuseihensyu.Combo耐震Ｃｏｎ3.Items(i).ToString, " ") - 1)) Then
                         zokuseihensyu.Combo耐震Ｃｏｎ3.Text = zokuseihensyu.Combo耐震Ｃｏｎ3.Items(i).ToString
                         Exit For
                     End If

@@ -488,7 +488,7 @@ iraira:                                                         'ファイルが
     ''' Draws the item text vertically centred. In a 20-pixel row, 12-pixel-high text starts 4
     ''' pixels down.
     ''' </summary>
-    Private Sub Combo屋根仕様_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs)
+    Friend Sub Combo屋根仕様_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs)
         'DrawItemイベントでユーザーが描画を行うことを指定する
 
         '項目の描画

@@ -312,7 +312,7 @@ Partial Public Class zokuseihensyu
 							' Trim. Each combo item must hold a space after its code. Without one,
 							' InStr gives 0, Left gets a length of -1 and throws. If no item
 							' matches, the combo keeps its previous text.
-							If Trim(Str(CadData(WWorkLine, 27))) = Left(Combo耐震Ｃｏｎ1.Items(Low).ToString, InStr(Combo耐震Ｃｏｎ1.Items(Low).ToString, " ") - 1) Then
+							If Trim(Str(CadData(WWorkLine, 27))) = Microsoft.VisualBasic.Left(Combo耐震Ｃｏｎ1.Items(Low).ToString, InStr(Combo耐震Ｃｏｎ1.Items(Low).ToString, " ") - 1) Then
 								Combo耐震Ｃｏｎ1.Text = Combo耐震Ｃｏｎ1.Items(Low).ToString
 								Exit For
 							End If
@@ -345,7 +345,7 @@ Partial Public Class zokuseihensyu
 						Text耐力2.Visible = False
 					Else
 						For saiLow = 0 To Combo耐震Ｃｏｎ2.Items.Count - 1
-							If Trim(Str(CadData(WWorkLine, 28))) = Left(Combo耐震Ｃｏｎ2.Items(saiLow).ToString, InStr(Combo耐震Ｃｏｎ2.Items(saiLow).ToString, " ") - 1) Then
+							If Trim(Str(CadData(WWorkLine, 28))) = Microsoft.VisualBasic.Left(Combo耐震Ｃｏｎ2.Items(saiLow).ToString, InStr(Combo耐震Ｃｏｎ2.Items(saiLow).ToString, " ") - 1) Then
 								Combo耐震Ｃｏｎ2.Text = Combo耐震Ｃｏｎ2.Items(saiLow).ToString
 								Exit For
 							End If
@@ -373,7 +373,7 @@ Partial Public Class zokuseihensyu
 						Text耐力3.Visible = False
 					Else
 						For Lowa = 0 To Combo耐震Ｃｏｎ3.Items.Count - 1
-							If Trim(Str(CadData(WWorkLine, 29))) = Left(Combo耐震Ｃｏｎ3.Items(Lowa).ToString, InStr(Combo耐震Ｃｏｎ3.Items(Lowa).ToString, " ") - 1) Then
+							If Trim(Str(CadData(WWorkLine, 29))) = Microsoft.VisualBasic.Left(Combo耐震Ｃｏｎ3.Items(Lowa).ToString, InStr(Combo耐震Ｃｏｎ3.Items(Lowa).ToString, " ") - 1) Then
 								Combo耐震Ｃｏｎ3.Text = Combo耐震Ｃｏｎ3.Items(Lowa).ToString
 								Exit For
 							End If
