@@ -1,0 +1,31 @@
+Imports System.IO
+Imports WeldaVia
+
+Public Class StartAndExitTests
+    <Fact>
+    Public Sub Start_shows_a_new_empty_building_on_the_overview_page()
+        Ui.Run(Sub()
+                   Dim f = App.Start(withoutSettings:=True)
+                   Assert.Equal("耐震診断Converter5", f.Text)
+                   Assert.Equal(1, Kaisu)
+                   Assert.Equal(0, LineCount)
+                   Assert.True(f.TabControl1.Visible)
+                   Assert.False(f.main_bord.Visible)
+                   Assert.Equal(1, PTypeChk)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Exit_asks_first_then_writes_the_settings_file()
+        Ui.Run(Sub()
+                   Dim f = App.Start(withoutSettings:=True)
+                   Ui.Answer(DialogResult.No)
+                   App.Click(f.終了ToolStripMenuItem)
+                   Assert.True(f.Visible)
+                   Assert.False(File.Exists(App.SettingsFile))
+                   Ui.Answer(DialogResult.Yes)
+                   App.Click(f.終了ToolStripMenuItem)
+                   Assert.True(File.Exists(App.SettingsFile))
+               End Sub)
+    End Sub
+End Class
