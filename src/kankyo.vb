@@ -206,8 +206,8 @@ Public Class kankyo
             ' remaining folders.
             For n As Integer = 0 To 10
                 '１０回検索してファイル名を取り出す
-                If InStr(TyosaStr2, "\") > 0 Then
-                    TyosaStr2 = Mid(TyosaStr2, InStr(TyosaStr2, "\") + 1)
+                If InStr(TyosaStr2, IO.Path.DirectorySeparatorChar) > 0 Then
+                    TyosaStr2 = Mid(TyosaStr2, InStr(TyosaStr2, IO.Path.DirectorySeparatorChar) + 1)
                 Else
                     '検索場所のサブフォルダーが無くなった時
                     Exit For

@@ -368,6 +368,8 @@ L1:
         Dim Rx1(2) As String
         ListBox1.Items.Clear()           ' リストボックスを一度クリア
         parts = e.Data.GetData(DataFormats.FileDrop, False)
+        ' A "/" path of this host is handed on with "\", which the code below splits.
+        For n1 = 0 To UBound(parts) : parts(n1) = Replace(parts(n1), "/", "\") : Next
         ListBox1.Items.AddRange(parts)
 
         ' An empty drop does nothing.

@@ -453,11 +453,11 @@ JIKANSETTEIY1:
         GamenHyojiChk = False
         KanrenFileName = ""
         ' Each argument overwrites the previous one, so only the last command-line argument is
-        ' opened.
+        ' opened. A "/" path of this host is handed on with "\", which the code below splits.
         For Each arg As String In My.Application.CommandLineArgs
 
             Console.WriteLine(arg)
-            KanrenFileName = arg
+            KanrenFileName = Replace(arg, "/", "\")
 
 
         Next arg

@@ -4,6 +4,14 @@ Partial Public Class maincad
 
 
     ''' <summary>
+    ''' The code below splits the chosen path on "\"; a dialog on a host that writes paths with
+    ''' "/" hands them over in that form too.
+    ''' </summary>
+    Private Sub FileDialog_FileOk(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles OpenFileDialog1.FileOk, SaveFileDialog1.FileOk
+        sender.FileName = Replace(sender.FileName, "/", "\")
+    End Sub
+
+    ''' <summary>
     ''' Opens a .tv5 or .tv3 project. Opening a .tv5 creates a hidden lock file next to it, so a
     ''' second PC sees the project as in use and can only open it read-only.
     ''' </summary>
