@@ -21,8 +21,10 @@ Partial Public Class maincad
             ' pass is still offered.
             GoTo SEIRI
         End If
-        Dim Irekawari1 As Integer = 0
-        Dim Irekawari2 As Integer = 0
+        ' The counts before the pass; DataSeiri renumbers the floors, so fewer afterwards are the
+        ' floors it removed.
+        Dim Irekawari1 As Integer = Kaku4Count
+        Dim Irekawari2 As Integer = Kaku3Count
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 
         If Kaku4Count <> 0 Then
@@ -83,6 +85,8 @@ SEIRI:
             End If
         End If
 
+        ' From here Irekawari1 counts the overlapping floors removed.
+        Irekawari1 = 0
         If MessageBox.Show("四角床・三角床が重複している場合、整理します。" & vbCr & vbCr & "よろしいですか？", "確認", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.No Then
             ' 50000 marks the No answer. CHKEND still resets state and redraws, but the overlap
             ' report is skipped.

@@ -29,3 +29,24 @@ Public Class StartAndExitTests
                End Sub)
     End Sub
 End Class
+
+Public Class StartWithFileTests
+    <Fact>
+    Public Sub Start_with_a_tv5_argument_opens_it()
+        Dim plan = FileTests.NewPlan()
+        Dim args = GetType(ApplicationServices.ConsoleApplicationBase).GetProperty("InternalCommandLine", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Ui.Run(Sub()
+                   Dim given = Global.WeldaVia.My.Application.CommandLineArgs
+                   args.SetValue(Global.WeldaVia.My.Application, New ObjectModel.ReadOnlyCollection(Of String)({plan}))
+                   Try
+                       Dim f = FileTests.StartFresh()
+                       Assert.Equal(12, LineCount)
+                       Assert.Equal("耐震診断Converter5　　house.tv5", f.Text)
+                       Assert.Equal({FileTests.Held(Path.GetDirectoryName(plan)), "house.tv5", FileTests.Held(plan)}, {DATADRIVE, FileName, KOJIFOLDA(0)})
+                       Assert.Equal(System.Net.Dns.GetHostName(), File.ReadAllLines(FileTests.LockOf(plan))(0))
+                   Finally
+                       args.SetValue(Global.WeldaVia.My.Application, given)
+                   End Try
+               End Sub)
+    End Sub
+End Class
