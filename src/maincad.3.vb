@@ -218,7 +218,8 @@ JIKANSETTEIY1:
         Me.ToolStrip１階.Image = My.Resources.K1f1
         Me.ToolStrip２階.Image = My.Resources.K2f1
         Me.ToolStrip３階.Image = My.Resources.K3f1
-        KihonFolder = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\WeldaVia"
+        ' In the "\" form the file dialogs hand over, so DATADRIVE can be compared with it.
+        KihonFolder = Replace(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\WeldaVia", "/", "\")
 
         If Directory.Exists(KihonFolder) Then
         Else

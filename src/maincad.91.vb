@@ -195,6 +195,8 @@ Partial Public Class maincad
             ' entry.
             Me.読込履歴クリアToolStripMenuItem.Visible = True
             Me.読込履歴ToolStripMenuItem.Enabled = True
+            ' Shown again when the first entry comes after a start without a history file.
+            Me.読込履歴ToolStripMenuItem.Visible = True
         End If
     End Sub
 

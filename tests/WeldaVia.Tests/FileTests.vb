@@ -162,7 +162,7 @@ Public Class FileTests
                    AssertLoaded(f, plan)
                    AssertOwnLock(plan)
                    Assert.Equal("Matsuyama", f.Text所在地.Text)
-                   Assert.True(f.読込履歴01ToolStripMenuItem.Available)
+                   Assert.True(f.読込履歴ToolStripMenuItem.Available And f.読込履歴01ToolStripMenuItem.Available)
                End Sub)
     End Sub
 
@@ -301,6 +301,25 @@ Public Class FileTests
                    Assert.Equal(12, LineCount)
                    Assert.Equal(Held(Path.GetDirectoryName(plan)), DATADRIVE)
                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub A_plan_opened_from_the_default_folder_is_known_to_be_there()
+        Dim plan = Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "WeldaVia", Guid.NewGuid().ToString("N") & ".tv5")
+        WritePlan(plan)
+        Try
+            Ui.Run(Sub()
+                       Dim f = StartFresh()
+                       OpenByDialog(f, plan)
+                       Ui.Answer(DialogResult.OK, DialogResult.Cancel)
+                       App.Click(f.デフォルトフォルダToolStripMenuItem)
+                       Assert.StartsWith("フォルダ確認: 現在のフォルダが、", Said().Reverse().Skip(1).First())
+                       Assert.Equal("", TaihiDRIVE)
+                   End Sub)
+        Finally
+            File.Delete(plan)
+            File.Delete(LockOf(plan))
+        End Try
     End Sub
 
     <Fact>
