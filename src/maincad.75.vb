@@ -4,8 +4,8 @@ Partial Public Class maincad
 
 
     ''' <summary>
-    ''' The code below splits the chosen path on "\"; a dialog on a host that writes paths with
-    ''' "/" hands them over in that form too.
+    ''' Hands the chosen path on with "\": the code splits it on "\" into DATADRIVE, FileName and
+    ''' the lock name, and the dialogs of a host whose paths use "/" give it with "/".
     ''' </summary>
     Private Sub FileDialog_FileOk(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles OpenFileDialog1.FileOk, SaveFileDialog1.FileOk
         sender.FileName = Replace(sender.FileName, "/", "\")
