@@ -2,11 +2,11 @@ Partial Class zokuseihensyu
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' One handler serves both buttons, and the sender's Tag picks the action: 0 applies the edit
-    ''' and 1 cancels. Inside the apply branch, WorkSentakuSyile and WorkStyle decide which kind of
+    ''' One handler serves three buttons, and the sender's Tag picks the action: 0 applies the edit,
+    ''' 1 cancels and 2 opens the calculator. Inside the apply branch, WorkSentakuSyile and WorkStyle decide which kind of
     ''' element is edited.
     ''' </summary>
-    Private Sub Button属性設定_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button設定.Click, Button終了.Click
+    Private Sub Button属性設定_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button設定.Click, Button終了.Click, Button計算.Click
         Dim ibairitu As Single = 0
         Dim CC As Integer
 
@@ -882,6 +882,10 @@ Partial Class zokuseihensyu
                 SutiNyurokuData(21) = 0
                 SutiNyurokuData(22) = 0
                 Me.Close()
+            Case 2
+                '数値計算
+                FromZokuseiHensyu1 = 3
+                zokuseihensyu1.Show()
         End Select
     End Sub
 End Class
