@@ -3,8 +3,8 @@ Partial Class zokuseihensyu
 
     ''' <summary>
     ''' One handler serves three buttons, and the sender's Tag picks the action: 0 applies the edit,
-    ''' 1 cancels and 2 opens the calculator. Inside the apply branch, WorkSentakuSyile and WorkStyle decide which kind of
-    ''' element is edited.
+    ''' 1 cancels and 2 opens the calculator. Inside the apply branch, WorkSentakuSyile and
+    ''' WorkStyle decide which kind of element is edited.
     ''' </summary>
     Private Sub Button属性設定_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button設定.Click, Button終了.Click, Button計算.Click
         Dim ibairitu As Single = 0
