@@ -21,6 +21,10 @@ Friend Module App
     ''' with OK), optionally without a settings file, and returns its main window.
     ''' </summary>
     Friend Function Start(Optional withoutSettings As Boolean = False) As maincad
+        If Global.WeldaVia.My.Application.CommandLineArgs.SequenceEqual(Environment.GetCommandLineArgs().Skip(1)) Then
+            ' The test host's own arguments are no plan: the program starts as with none.
+            GetType(ApplicationServices.ConsoleApplicationBase).GetProperty("InternalCommandLine", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(Global.WeldaVia.My.Application, New ObjectModel.ReadOnlyCollection(Of String)({}))
+        End If
         If Global.WeldaVia.My.MyProject.Forms.m_maincad IsNot Nothing Then Global.WeldaVia.My.MyProject.Forms.maincad = Nothing
         If withoutSettings AndAlso File.Exists(SettingsFile) Then File.Delete(SettingsFile)
         Dim f = Main

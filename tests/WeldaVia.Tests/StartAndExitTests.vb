@@ -12,6 +12,7 @@ Public Class StartAndExitTests
                    Assert.True(f.TabControl1.Visible)
                    Assert.False(f.main_bord.Visible)
                    Assert.Equal(1, PTypeChk)
+                   Assert.DoesNotContain(Ui.Seen, Function(t) t.Contains("読込エラー"))
                End Sub)
     End Sub
 
