@@ -4,7 +4,8 @@ Option Explicit On
 ''' Non-modal window of the parallel copy/move tool (WorkStyle 18). maincad disables its menus,
 ''' input panels, toolbar and board and then shows it; while it is open the board takes the
 ''' picks, each of which reads the distance in Text平行距離 and copies (CopyMoveChk 0) or moves
-''' (CopyMoveChk 1) the picked line. Closing it gives back what maincad disabled.
+''' (CopyMoveChk 1) the picked line. Closing it (right click on the board or its close box) gives
+''' back what maincad disabled and returns to the select tool.
 ''' </summary>
 Public Class OffsetBord
     Inherits System.Windows.Forms.Form
@@ -65,6 +66,8 @@ Public Class OffsetBord
             .GroupBox2.Enabled = True
             .ToolStrip1.Enabled = True
             .main_bord.Enabled = True
+            '閉じるボタンで閉じた時も選択に戻す
+            If WorkStyle = 18 Then .RadioButton選択.Checked = True
         End With
     End Sub
 

@@ -556,6 +556,7 @@ Partial Public Class maincad
                             ptStart.Y = (Flame1X - ptStart2.Y) * scaleFactor
                             ptEnd.X = -500000
                             ptEnd.Y = -500000
+                            Exit Select
 
                         Else
                             If Sankaku = 2 Then
@@ -2517,7 +2518,7 @@ Partial Public Class maincad
 
                 ElseIf WorkStyle = 18 Then
                     ' Cancels the picked line if one is pending; otherwise closes the offset
-                    ' form.
+                    ' form and returns to the select tool.
                     If drawFlag = True Then
                         If ptEnd.X <> -500000 Then
                             DrawRubberLine(ptStart, ptEnd)
@@ -2526,8 +2527,7 @@ Partial Public Class maincad
                         drawFlag = False
                         GamenSaihyoji()
                     Else
-                        OffsetFormChk = False
-                        OffsetBord.Close()
+                        OffSetBordHyoji()
                     End If
 
                 ElseIf WorkStyle = 31 Then

@@ -161,7 +161,7 @@ Partial Public Class maincad
     ''' fields hold now. All three cases share the one pair. Each item disables itself afterwards,
     ''' because a second run would apply the original move again.
     ''' </summary>
-    Private Sub 移動後前戻ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 前に戻すToolStripMenuItem.Click, 前に戻す２ToolStripMenuItem.Click
+    Private Sub 移動後前戻ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 前に戻すToolStripMenuItem.Click, 前に戻す２ToolStripMenuItem.Click, 前に戻す３ToolStripMenuItem.Click
         Select Case sender.tag
             Case 10
                 '２点移動した場合、前に戻す１

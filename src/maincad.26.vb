@@ -93,8 +93,8 @@ Partial Public Class maincad
             ToolStrip1.Enabled = False
             main_bord.Enabled = False
 
-            ' The flag is cleared before the dialog closes, and the editing controls stay disabled
-            ' when this returns.
+            ' The flag is cleared before the dialog closes; the dialog's FormClosed gives the
+            ' editing controls back.
             HeikoHukusyaChk = False
             RadioButton選択.Checked = True
             OffsetBord.Close()

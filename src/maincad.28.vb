@@ -328,7 +328,22 @@ L1:
 
     End Sub
 
+    ''' <summary>
+    ''' Fills the lists ToriSinKohTen reads: ListBox5 with the X of each vertical line and ListBox6
+    ''' with the Y of each horizontal line on floor Kaisu, the lines KohTenSerch pairs (auxiliary
+    ''' lines only while they are shown), so an X and a Y taken together is one of their crossings.
+    ''' </summary>
     Private Sub ToriSinKohTenSerch()
+        Dim ii As Integer
+
+        ListBox5.Items.Clear()
+        ListBox6.Items.Clear()
+        For ii = 1 To LineCount
+            If CadData(ii, 8) = Kaisu And Not (補助線表示ToolStripMenuItem.Checked = False And CadData(ii, 0) = 1) Then
+                If CadData(ii, 1) = CadData(ii, 3) And CadData(ii, 2) <> CadData(ii, 4) Then ListBox5.Items.Add(CadData(ii, 1))
+                If CadData(ii, 2) = CadData(ii, 4) And CadData(ii, 1) <> CadData(ii, 3) Then ListBox6.Items.Add(CadData(ii, 2))
+            End If
+        Next ii
 
     End Sub
 
