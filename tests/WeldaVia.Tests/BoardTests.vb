@@ -88,11 +88,13 @@ Friend Module Board
     ''' <summary>How many pixels of the board image are drawn on (every second one counted).</summary>
     Friend Function Ink() As Integer
         Dim bmp = CType(App.Main.main_bord.Image, Bitmap)
+        Dim n = 0
         For x = 0 To bmp.Width - 1 Step 2
             For y = 0 To bmp.Height - 1 Step 2
-                If bmp.GetPixel(x, y).A <> 0 Then Ink += 1
+                If bmp.GetPixel(x, y).A <> 0 Then n += 1
             Next
         Next
+        Return n
     End Function
 
     ''' <summary>The colour on the screen at plan point (x, y), where the rubber bands are drawn.</summary>
