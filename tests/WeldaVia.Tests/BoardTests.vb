@@ -2,10 +2,6 @@ Imports System.IO
 Imports System.Reflection
 Imports WeldaVia
 
-' Every test drives the one UI thread of Ui and the program's shared globals, so test classes
-' must not run side by side.
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
-
 ''' <summary>Mouse, keys and readouts of main_bord, at plan (mm) places, as a user gives them.</summary>
 Friend Module Board
     ''' <summary>The board pixel of plan point (x, y) mm, by the transform GamenSaihyoji draws with.</summary>

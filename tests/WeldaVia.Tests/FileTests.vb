@@ -2,10 +2,6 @@ Imports System.IO
 Imports System.Reflection
 Imports WeldaVia
 
-' Every test body runs on Ui's one thread and its modal dialogs pump messages: a body of another
-' class started in parallel would run inside them. So test classes run one after the other.
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
-
 ''' <summary>File, history and background-data jobs (JOBS.md B1-B16, C1-C3, F3), run from the program's start.</summary>
 Public Class FileTests
     ''' <summary>

@@ -1,5 +1,9 @@
 Imports System.Threading
 
+' Every test drives the one UI thread below and the program's shared globals, and a modal dialog's
+' message loop would run a body started in parallel: so test classes run one after the other.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Runs every test body on one UI thread, since the forms' default instances (maincad,
 ''' zokuseihensyu, ...) belong to the thread that made them, and answers the modal dialogs that
@@ -73,7 +77,7 @@ Friend Module Ui
 
     Private Function ButtonFor(c As Control, result As DialogResult) As Button
         For Each child As Control In c.Controls
-            If TypeOf child Is Button AndAlso CType(child, Button).DialogResult = result Then Return CType(child, Button)
+            If TypeOf child Is Button AndAlso child.Visible AndAlso CType(child, Button).DialogResult = result Then Return CType(child, Button)
             Dim inner = ButtonFor(child, result)
             If inner IsNot Nothing Then Return inner
         Next
