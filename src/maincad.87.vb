@@ -164,8 +164,6 @@ xEnd:
     ''' unknown tag falls through to the warning.
     ''' </summary>
     Private Sub Radio基礎仕様_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radio基礎1.CheckedChanged, Radio基礎2.CheckedChanged, Radio基礎3.CheckedChanged
-        ' Restoring saved values at start-up neither warns nor marks the data unsaved.
-        If Not SaisyoChk Then Exit Sub 'イニシャル時
         HozonCHK = True
         Select Case sender.tag
             Case 1
@@ -183,6 +181,8 @@ xEnd:
                 KisoBunRui = 3
                 If Radio基礎無筋３.Checked Or Radio基礎玉石２.Checked Or Radio基礎その他.Checked Then Exit Sub
         End Select
+        ' Restoring saved values at start-up, or a choice made before any floor page was opened, does not warn.
+        If Not SaisyoChk Then Exit Sub 'イニシャル時
         MessageBox.Show("基礎仕様と、基礎形式で、違いが生じています。" & vbCr & vbCr & _
                         "確認が必要です。", "注意", MessageBoxButtons.OK, MessageBoxIcon.Warning)
     End Sub
