@@ -25,6 +25,9 @@ Public Class SettingsTests
                    k.Radio拡大倍率３.Checked = True
                    k.Radio画面標準４.Checked = True
                    k.Radioグリッド濃.Checked = True
+                   k.Checkグリッド表示.Checked = False
+                   k.Check斜め表示.Checked = False
+                   k.Radio文字5.Checked = True
                    Ui.Answer(DialogResult.Yes)
                    k.Button設定.PerformClick()
                    Ui.Pump()
@@ -42,6 +45,9 @@ Public Class SettingsTests
                    Assert.Equal(3, CInt(ZoomBaiRitu))
                    Assert.Equal(4, CInt(HyojunBairitu))
                    Assert.Equal(3, CInt(GridColor))
+                   Assert.False(GRIDONCHK)
+                   Assert.False(NanameMojiHyojiChk)
+                   Assert.Equal(89, f.List室名一覧.Width)
                    k = OpenSettings(f)
                    Assert.Equal("2000", k.Textグリッド寸法.Text)
                    Assert.True(k.Radio拡大倍率３.Checked)
