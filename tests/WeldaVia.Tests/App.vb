@@ -27,6 +27,13 @@ Friend Module App
         End If
         If Global.WeldaVia.My.MyProject.Forms.m_maincad IsNot Nothing Then Global.WeldaVia.My.MyProject.Forms.maincad = Nothing
         If withoutSettings AndAlso File.Exists(SettingsFile) Then File.Delete(SettingsFile)
+        ' The start copies the wall-spec lists from Application.StartupPath, which under the test
+        ' host is the host's folder: they are put there from beside the test build, as the start would.
+        Dim data = Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "WeldaVia")
+        Directory.CreateDirectory(data)
+        For Each name In {"外面要素.txt", "芯要素.txt"}
+            File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, name), Path.Combine(data, name), True)
+        Next
         Dim f = Main
         f.Show()
         Ui.Pump(200)

@@ -10,33 +10,20 @@ Public Class AttributeDialogTests
         End Get
     End Property
 
-    ''' <summary>
-    ''' Starts the program (without the dialogs an earlier test left open) with the wall-spec lists
-    ''' in its data folder. The program's start copies them there from Application.StartupPath,
-    ''' which under the test host is the host's folder, so they are copied here from the test output
-    ''' folder, where the build puts them.
-    ''' </summary>
+    ''' <summary>Starts the program (without the dialogs an earlier test left open) on floor 1.</summary>
     Private Shared Function StartWithSpecLists() As maincad
         With Global.WeldaVia.My.MyProject.Forms
             If .m_zokuseihensyu IsNot Nothing Then .zokuseihensyu = Nothing
             If .m_zokuseihensyu1 IsNot Nothing Then .zokuseihensyu1 = Nothing
         End With
         Dim f = App.Start(withoutSettings:=True)
-        Dim data = Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "WeldaVia")
-        For Each name In {"外面要素.txt", "芯要素.txt"}
-            File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, name), Path.Combine(data, name), True)
-        Next
         App.Click(f.ToolStrip１階)
         Return f
     End Function
 
     ''' <summary>A left click (press and release) on the board at plan point x, y (mm).</summary>
     Private Shared Sub ClickBoard(x As Double, y As Double)
-        Dim b = App.Main.main_bord
-        Dim args = New MouseEventArgs(MouseButtons.Left, 1, CInt(x * scaleFactor + b.Width / 2 + b.Width * GentenX), CInt(-y * scaleFactor + b.Height / 2 + b.Height * GentenY), 0)
-        For Each name In {"OnMouseMove", "OnMouseDown", "OnMouseUp"}
-            GetType(Control).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(b, {args})
-        Next
+        Board.ClickAt(x, y)
         Ui.Pump()
     End Sub
 
