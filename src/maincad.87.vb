@@ -352,7 +352,7 @@ xEnd:
                            "Enterキーで、場所が表示できます。", "確認", MessageBoxButtons.YesNo, MessageBoxIcon.Information, _
                            MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
             ' True keeps the text on the clipboard after the application exits.
-            Clipboard.SetDataObject(DATADRIVE, True)
+            Clipboard.SetDataObject(DATADRIVE.Replace("\"c, IO.Path.DirectorySeparatorChar), True)
         End If
     End Sub
 

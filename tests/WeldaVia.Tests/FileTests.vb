@@ -326,7 +326,8 @@ Public Class FileTests
                    OpenByDialog(f, plan)
                    Ui.Answer(DialogResult.Yes)
                    App.Click(f.フォルダクリップToolStripMenuItem)
-                   Assert.Equal(DATADRIVE, Clipboard.GetText())
+                   Assert.Equal(Path.GetDirectoryName(plan), Clipboard.GetText())
+                   Assert.True(Directory.Exists(Clipboard.GetText()))
                End Sub)
     End Sub
 
