@@ -23,6 +23,8 @@ Partial Public Class maincad
         Dim i As String
         Dim Dwk As Date
         Dim kFolder As String
+        Dim hen, hyo, stp As Boolean
+        Dim yomi As Boolean = False
 
         kFolder = ""
 
@@ -44,6 +46,9 @@ Partial Public Class maincad
         End If
 
 
+        hen = 編集ToolStripMenuItem.Enabled
+        hyo = 表示ToolStripMenuItem.Enabled
+        stp = Panel入力状態.Enabled
         ファイルToolStripMenuItem.Enabled = False '20131304
         読込履歴ToolStripMenuItem.Enabled = False
         編集ToolStripMenuItem.Enabled = False
@@ -181,6 +186,7 @@ Partial Public Class maincad
 
                             If System.Windows.Forms.MessageBox.Show("選択したファイルを、強制的に読み込みますか？", _
                                                                  "確認", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = System.Windows.Forms.DialogResult.Yes Then
+                                旧ロック削除()
                                 HAYAIMONOGATI = True
                                 KanriPCname = YomikomiFileName
 
@@ -204,6 +210,7 @@ Partial Public Class maincad
                                                                              "「名前を付けて保存」から、保存はできます。", _
                                                                             "確認", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = System.Windows.Forms.DialogResult.Yes Then
 
+                            旧ロック削除()
                             HAYAIMONOGATI = False
                             KanriPCname = YomikomiFileName
 
@@ -254,6 +261,7 @@ Partial Public Class maincad
             ' Clears the current project before data_read. VELRAVEL3Chk tells data_read which format to
             ' expect.
             FileNew()
+            yomi = True
 
             FileName = "" '20130306
 
@@ -303,6 +311,9 @@ Partial Public Class maincad
 
             main_bord.Enabled = True
             TabControl1.Enabled = True
+            編集ToolStripMenuItem.Enabled = hen
+            表示ToolStripMenuItem.Enabled = hyo
+            Panel入力状態.Enabled = stp
 
             Exit Sub
         End If
@@ -328,6 +339,11 @@ JUMPOP9:
 
         main_bord.Enabled = True
         TabControl1.Enabled = True
+        If yomi = False Then
+            編集ToolStripMenuItem.Enabled = hen
+            表示ToolStripMenuItem.Enabled = hyo
+            Panel入力状態.Enabled = stp
+        End If
         Panel設計概要.Focus()
         Exit Sub
 
@@ -336,6 +352,18 @@ JUMPLAST:
         Me.Close()
 
 
+    End Sub
+
+    ''' <summary>
+    ''' Deletes the lock this PC holds on an earlier project when a different project is opened.
+    ''' </summary>
+    Private Sub 旧ロック削除()
+        If HAYAIMONOGATI = True AndAlso KanriPCname <> "" AndAlso KanriPCname <> YomikomiFileName Then
+            If Dir(KanriPCname, FileAttribute.Hidden) <> "" Then
+                SetAttr(KanriPCname, FileAttribute.Normal)
+                System.IO.File.Delete(KanriPCname)
+            End If
+        End If
     End Sub
 
     ''' <summary>
@@ -567,6 +595,8 @@ JUMPOP9:
 
         main_bord.Enabled = True
         TabControl1.Enabled = True
+        編集ToolStripMenuItem.Enabled = True
+        表示ToolStripMenuItem.Enabled = True
 
     End Sub
 

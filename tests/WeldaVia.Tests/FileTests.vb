@@ -176,6 +176,20 @@ Public Class FileTests
     End Sub
 
     <Fact>
+    Public Sub Cancelling_the_open_dialog_leaves_the_floor_page_editable()
+        Dim plan = NewPlan()
+        Ui.Run(Sub()
+                   Dim f = StartFresh()
+                   OpenByDialog(f, plan)
+                   App.Click(f.ToolStrip１階)
+                   Ui.Answer(DialogResult.Cancel)
+                   App.Click(f.開くToolStripMenuItem)
+                   Assert.True(f.編集ToolStripMenuItem.Enabled And f.表示ToolStripMenuItem.Enabled And f.Panel入力状態.Enabled)
+                   Assert.Equal(12, LineCount)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Open_refuses_a_file_of_another_format()
         Dim bad = Path.Combine(NewFolder(), "note.tv5")
         File.WriteAllText(bad, "not a plan")
@@ -231,6 +245,21 @@ Public Class FileTests
                    Ui.Answer(DialogResult.Yes)
                    App.Click(f.新規作成ToolStripMenuItem)
                    Assert.Equal("otherpc", File.ReadAllLines(LockOf(plan))(0))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Opening_another_plan_read_only_releases_the_lock_of_the_plan_before()
+        Dim plan = NewPlan()
+        Dim other = NewPlan()
+        File.WriteAllLines(LockOf(other), {"otherpc", "date", "time"})
+        Ui.Run(Sub()
+                   Dim f = StartFresh()
+                   OpenByDialog(f, plan)
+                   AssertOwnLock(plan)
+                   OpenByDialog(f, other, DialogResult.Yes)
+                   Assert.False(File.Exists(LockOf(plan)))
+                   Assert.Equal("otherpc", File.ReadAllLines(LockOf(other))(0))
                End Sub)
     End Sub
 
