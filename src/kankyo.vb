@@ -78,7 +78,7 @@ Public Class kankyo
             '省略時の動詞が記録されていない場合、openを使用
             '注意；記録されているのが、openであっても別の動詞であっても.hoge\shell\<動詞>\commandから
             'コマンドを取り出す
-            extra = GetDefaultValueFromClassesRoot(fileType + "shell").Split(","c)(0)
+            extra = GetDefaultValueFromClassesRoot(fileType + "\shell").Split(","c)(0)
             ' Only reached when the caller passed an empty verb. Both callers here pass "open".
             If (extra.Length = 0) Then
                 extra = "open"
