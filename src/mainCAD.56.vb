@@ -121,6 +121,7 @@ Partial Public Class maincad
                                 ' The fill colour comes from column 15 of the third corner's row.
                                 ' Only 1 and 2 have their own colours; any other value gets the
                                 ' default.
+                                Brush.Dispose()
                                 If CadData(j, 15) = 1 Then
                                     Brush = New System.Drawing.SolidBrush(ColorTranslator.FromOle(RGB(215, 215, 255)))
                                 ElseIf CadData(j, 15) = 2 Then
@@ -151,6 +152,7 @@ Partial Public Class maincad
                                 ' ScaleTransform after DrawString undoes it, and the two must stay
                                 ' paired or later drawing is upside down.
                                 g.ScaleTransform(1.0, -1.0)
+                                Brush.Dispose()
                                 Brush = New System.Drawing.SolidBrush(ColorTranslator.FromOle(RGB(51, 0, 204)))
 
                                 ' Label goes at the centroid of the three corners, floored.
@@ -168,7 +170,7 @@ Partial Public Class maincad
                                 ' centred there. Example: centre (100,100) and text 400 by 100
                                 ' gives x = -100, y = -150.
                                 y = -y1 - Math.Round(layout.Height / 2, 0)
-                                g.DrawString(Heyamei, stFontFamily, Brush, x, y)
+                                g.DrawString(Heyamei, stFontFamily, Brush, New RectangleF(x, y, 3000, layout.Height), sf)
                                 g.ScaleTransform(1.0, -1.0)
                             End If
                             ' Leaving after the last corner ignores any further rows with the same
@@ -179,6 +181,10 @@ Partial Public Class maincad
                 Next j
             Next i
         End If
+        Brush.Dispose()
+        myPen.Dispose()
+        sf.Dispose()
+        stFontFamily.Dispose()
     End Sub
 
     '■  ４角形描画  柱型座標　Version 2　■
@@ -304,6 +310,7 @@ Partial Public Class maincad
                             Else
 
                                 ' Column 15 of the fourth corner's row picks the fill colour.
+                                Brush.Dispose()
                                 If Val(CadData(d, 15)) = 1 Then
                                     Brush = New System.Drawing.SolidBrush(ColorTranslator.FromOle(RGB(215, 215, 255)))
                                 ElseIf Val(CadData(d, 15)) = 2 Then
@@ -328,6 +335,7 @@ Partial Public Class maincad
 
                             Else
                                 g.ScaleTransform(1.0, -1.0)
+                                Brush.Dispose()
                                 Brush = New System.Drawing.SolidBrush(ColorTranslator.FromOle(RGB(51, 0, 204)))
 
                                 ' Label centre is the midpoint of corners 1 and 3, floored.
@@ -341,7 +349,7 @@ Partial Public Class maincad
                                 layout = g.MeasureString(Heyamei, stFontFamily, 3000, sf)
                                 x = x1 - Math.Round(layout.Width / 2, 0)
                                 y = -y1 - Math.Round(layout.Height / 2, 0)
-                                g.DrawString(Heyamei, stFontFamily, Brush, x, y)
+                                g.DrawString(Heyamei, stFontFamily, Brush, New RectangleF(x, y, 3000, layout.Height), sf)
                                 g.ScaleTransform(1.0, -1.0)
                             End If
                             ' Leaving after the fourth corner ignores any further rows with the
@@ -352,6 +360,10 @@ Partial Public Class maincad
                 Next d
             Next i
         End If
+        Brush.Dispose()
+        myPen.Dispose()
+        sf.Dispose()
+        stFontFamily.Dispose()
 
     End Sub
 
@@ -436,6 +448,8 @@ Partial Public Class maincad
         '指定した座標を結ぶ多角形を作成
 
         If WorkStyle = 4 Or WorkStyle = 5 Or WorkStyle = 6 Then
+            myPen.Dispose()
+            Brush.Dispose()
             myPen = New System.Drawing.Pen(ColorTranslator.FromOle(RGB(255, 0, 255)))
             Brush = New System.Drawing.SolidBrush(ColorTranslator.FromOle(RGB(255, 204, 255)))
             g.FillPolygon(Brush, myPoints, Drawing2D.FillMode.Winding)
@@ -448,6 +462,7 @@ Partial Public Class maincad
                 ' A brush is chosen only when WorkSentakuSyile is 0; otherwise the pale fill from
                 ' the start of this routine is used.
                 If WorkSentakuSyile = 0 Then '床仕上げ選択　0:塗床　1:パノ　2:タイル
+                    Brush.Dispose()
                     If YukaZokuSei = 1 Then
                         Brush = New System.Drawing.SolidBrush(ColorTranslator.FromOle(RGB(215, 215, 255)))
                     ElseIf YukaZokuSei = 2 Then
@@ -459,6 +474,7 @@ Partial Public Class maincad
 
                 g.FillPolygon(Brush, myPoints, Drawing2D.FillMode.Winding)
             End If
+            myPen.Dispose()
             myPen = New System.Drawing.Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
             g.DrawPolygon(myPen, myPoints)
         End If
@@ -466,6 +482,7 @@ Partial Public Class maincad
 
         g.ScaleTransform(1.0F, -1.0F)
         'Y座標反転は終了
+        Brush.Dispose()
 
         '  座標を指定した文字を表示 
         Brush = New System.Drawing.SolidBrush(ColorTranslator.FromOle(RGB(51, 0, 204)))
@@ -482,8 +499,12 @@ Partial Public Class maincad
         layout = g.MeasureString(Situmei, stFontFamily, 3000, sf)
         x = x1 - Math.Round(layout.Width / 2, 0)
         y = -y1 - Math.Round(layout.Height / 2, 0)
-        g.DrawString(Situmei, stFontFamily, Brush, x, y)
+        g.DrawString(Situmei, stFontFamily, Brush, New RectangleF(x, y, 3000, layout.Height), sf)
         g.ScaleTransform(1.0F, -1.0F)
+        Brush.Dispose()
+        myPen.Dispose()
+        sf.Dispose()
+        stFontFamily.Dispose()
 
 
     End Sub
