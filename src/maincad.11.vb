@@ -52,11 +52,13 @@ Partial Public Class maincad
         Dim q As Integer
 
 
-        ' In WorkStyle 35 the points are divided by the old scale here, ahead of the key handling,
-        ' so the zoom and Home branches can multiply them by the new one. SutiNyurokuDataCount 2
-        ' touches points 0 and 1, 3 adds point 2, and any other value adds point 3.
+        ' In WorkStyle 35 the points are divided by the old scale here, only for a zoom or Home key
+        ' while drawFlag is set, so those branches can multiply them by the new one (or by the old
+        ' one again when a zoom step is refused). SutiNyurokuDataCount 2 touches points 0 and 1,
+        ' 3 adds point 2, and any other value adds point 3.
         Select Case WorkStyle　'作図状態？
             Case 35
+                If Not drawFlag OrElse (e.KeyCode <> Keys.PageUp AndAlso e.KeyCode <> Keys.PageDown AndAlso e.KeyCode <> Keys.Home) Then GoTo lbl_keydown
                 ptSakuzu(0).X = ptSakuzu(0).X / scaleFactor　　　　'始点Ｘ座標
                 ptSakuzu(0).Y = ptSakuzu(0).Y / scaleFactor　　　　'始点Ｙ座標
 
@@ -219,12 +221,14 @@ lbl_keydown:
                     scaleFactor = scaleFactor - 0.005F
                     If scaleFactor < 0.01 Then
                         scaleFactor = reset_scl
+                        If drawFlag AndAlso WorkStyle = 35 Then SakuzuScale(scaleFactor)
                         Exit Sub
                     End If
                 Else
                     scaleFactor = scaleFactor + 0.005F
                     If scaleFactor > 0.08 Then
                         scaleFactor = reset_scl
+                        If drawFlag AndAlso WorkStyle = 35 Then SakuzuScale(scaleFactor)
                         Exit Sub
                     End If
                 End If
@@ -342,12 +346,14 @@ lbl_keydown2:
                     scaleFactor = scaleFactor + 0.005F
                     If scaleFactor > 0.08 Then 'max2011.9.19
                         scaleFactor = reset_scl
+                        If drawFlag AndAlso WorkStyle = 35 Then SakuzuScale(scaleFactor)
                         Exit Sub
                     End If
                 Else
                     scaleFactor = scaleFactor - 0.005F
                     If scaleFactor < 0.01 Then 'min2011.9.19
                         scaleFactor = reset_scl
+                        If drawFlag AndAlso WorkStyle = 35 Then SakuzuScale(scaleFactor)
                         Exit Sub
                     End If
                 End If
@@ -596,6 +602,16 @@ lbl_keydown4:
         End If
         Cursor.Current = Cursors.Default  ' Turns the hourglass back to an arrow.
 
+    End Sub
+
+    ' Multiplies the WorkStyle 35 points by f. The view handlers call it where a refused zoom
+    ' step must undo the division by the scale made on entry.
+    Private Sub SakuzuScale(ByVal f As Double)
+        Dim i As Integer
+        For i = 0 To If(SutiNyurokuDataCount = 2, 1, If(SutiNyurokuDataCount = 3, 2, 3))
+            ptSakuzu(i).X = ptSakuzu(i).X * f
+            ptSakuzu(i).Y = ptSakuzu(i).Y * f
+        Next
     End Sub
 
 
