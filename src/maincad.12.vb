@@ -37,11 +37,12 @@ Partial Public Class maincad
         XhoseiPt = ptStart.X / scaleFactor + xhosei
         Yhosei = -ptStart.Y / scaleFactor + ykijun
 
-        ' For WorkStyle 35 the ptSakuzu points are divided by the scale in force before the wheel
-        ' turn. The zoom branches below multiply them by the new scale, so the shape keeps its
-        ' drawing size. SutiNyurokuDataCount 2 scales points 0-1, 3 scales points 0-2, and any
-        ' other count scales points 0-3.
-        If WorkStyle = 35 Then
+        ' For WorkStyle 35, when this wheel turn zooms while drawFlag is set, the ptSakuzu points
+        ' are divided by the scale in force before the wheel turn. The zoom branches below multiply
+        ' them by the new scale, or by the old one again when the step is refused, so the shape
+        ' keeps its drawing size. SutiNyurokuDataCount 2 scales points 0-1, 3 scales points 0-2,
+        ' and any other count scales points 0-3.
+        If WorkStyle = 35 AndAlso drawFlag AndAlso Control.ModifierKeys <> Keys.Shift AndAlso Control.ModifierKeys <> Keys.Control Then
             ptSakuzu(0).X = ptSakuzu(0).X / scaleFactor
             ptSakuzu(0).Y = ptSakuzu(0).Y / scaleFactor
             ptSakuzu(1).X = ptSakuzu(1).X / scaleFactor
@@ -113,6 +114,7 @@ Partial Public Class maincad
                     scaleFactor = scaleFactor - 0.005F
                     If scaleFactor < 0.01 Then
                         scaleFactor = KeepSacale
+                        If drawFlag AndAlso WorkStyle = 35 Then SakuzuScale(scaleFactor)
                         Exit Sub
                     Else
                         'マウスアップダウンのポイントの計算をする フラグで管理
@@ -302,6 +304,7 @@ Partial Public Class maincad
                     scaleFactor = scaleFactor + 0.005F
                     If scaleFactor > 0.08 Then
                         scaleFactor = KeepSacale
+                        If drawFlag AndAlso WorkStyle = 35 Then SakuzuScale(scaleFactor)
                         Exit Sub
                     Else
                         'マウスアップダウンのポイントの計算をする フラグで管理
