@@ -15,6 +15,7 @@ Partial Public Class maincad
         ' A new Graphics is created on every move. Its transform puts the origin at the board
         ' centre, shifted by the GentenX, GentenY fractions of the board size, with Y pointing
         ' up.
+        If gMove IsNot Nothing Then gMove.Dispose()
         gMove = main_bord.CreateGraphics()
         Dim w, x, h, y As Integer
         w = main_bord.Width 'PictureBoxの幅
@@ -346,6 +347,7 @@ Partial Public Class maincad
 
     Private Sub main_bord_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles main_bord.MouseDown
 
+        If gM IsNot Nothing Then gM.Dispose()
         gM = main_bord.CreateGraphics()
 
         w = main_bord.Width 'PictureBoxの幅

@@ -138,7 +138,7 @@ Partial Public Class maincad
 
     ''' <summary>
     ''' Graphics implements IDisposable and holds a native drawing handle. Assigning a new one to g,
-    ''' gSub, gSH, gSubS, gM or gMove does not release the one it replaces.
+    ''' gSub, gSH or gSubS does not release the one it replaces; gM and gMove are disposed first.
     ''' </summary>
     Dim g As Graphics
     Dim gSub As Graphics
