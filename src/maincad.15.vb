@@ -25,6 +25,7 @@ Partial Public Class maincad
         Buf = ""
         buf2 = ""
         ReDim px(6)
+        If gM IsNot Nothing Then gM.Dispose()
         gM = main_bord.CreateGraphics()
         Dim pen As New Pen(ColorTranslator.FromOle(RGB(255, 0, 255)))
         ReDim idata(1)
@@ -457,13 +458,13 @@ Partial Public Class maincad
 1:
                         ' YukaJuhukuUMU is True here only if the row cap was hit part way
                         ' through the rectangle or the user chose to drop an overlapping
-                        ' floor. Every row of type 2 or 21 with this Kaku4Count on this Kaisu
+                        ' floor. Every row of type 2, 10 or 21 with this Kaku4Count on this Kaisu
                         ' has all 30 columns zeroed before DataSeiri runs. The match holds
                         ' only this rectangle's rows because Kaku4Count was raised once for it
                         ' before its edges were written.
                         If YukaJuhukuUMU = True Then
                             For N = 1 To LineCount
-                                If (CadData(N, 0) = 2 Or CadData(N, 0) = 21) And CadData(N, 9) = Kaku4Count And CadData(N, 8) = Kaisu Then
+                                If (CadData(N, 0) = 2 Or CadData(N, 0) = 10 Or CadData(N, 0) = 21) And CadData(N, 9) = Kaku4Count And CadData(N, 8) = Kaisu Then
                                     For N2 = 0 To 29
                                         CadData(N, N2) = 0
                                     Next
@@ -713,7 +714,7 @@ Partial Public Class maincad
                                 IdoHukusyaChk = True
                                 Cursor.Current = Cursors.Default
                                 ToolStripStatusLabel1.Text = "　基準点を左クリック　取り消しは、右クリック"
-                                pen = New Pen(ColorTranslator.FromOle(RGB(255, 0, 255)))
+                                pen.Color = ColorTranslator.FromOle(RGB(255, 0, 255))
                                 For I = 1 To ItijiDataCount
                                     ' Rows of type 6, 8 and 9 are stored with both ends equal
                                     ' and are not highlighted as lines.
@@ -739,6 +740,8 @@ Partial Public Class maincad
                                 ' has been highlighted. The handler exits without showing the
                                 ' offset panel.
                                 If ItijiDataCount > 50 Then
+                                    IdoHukusyaChk = False
+                                    ItijiDataCount = 0
                                     drawFlag = False
                                     ToolStrip1.Enabled = True
                                     If WorkStyle = 4 Then
@@ -1322,7 +1325,7 @@ Partial Public Class maincad
                         px(3) = Int(Val(CadData(WorkLine, 3)))
                         px(4) = Int(Val(CadData(WorkLine, 4)))
 
-                        pen = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
+                        pen.Color = ColorTranslator.FromOle(RGB(255, 0, 0))
                         If CadData(WorkLine, 0) = 4 And (CadData(WorkLine, 27) = 58 Or CadData(WorkLine, 27) = 59) Then '耐震壁の時のみ
                             pen.Width = 20
                             If Val(CadData(WorkLine, 1)) = Val(CadData(WorkLine, 3)) Then '座標指定
@@ -1612,7 +1615,7 @@ Partial Public Class maincad
                             px(3) = Int(PX3)
                             px(4) = Int(PY3)
 
-                            pen = New Pen(ColorTranslator.FromOle(RGB(255, 0, 255)))
+                            pen.Color = ColorTranslator.FromOle(RGB(255, 0, 255))
 
                             pen.Width = 80
                             gM.DrawLine(pen, px(1), px(2), px(3), px(4))
@@ -1815,7 +1818,7 @@ Partial Public Class maincad
                                 IdoHukusyaChk = True
                                 Cursor.Current = Cursors.Default
                                 ToolStripStatusLabel1.Text = "　基準点を左クリック　取り消しは、右クリック"
-                                pen = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
+                                pen.Color = ColorTranslator.FromOle(RGB(255, 0, 0))
                                 pen.Width = 80
                                 For I = 1 To SankakuDataCount
                                     px(1) = Val(SankakuData(I, 1))
@@ -2126,7 +2129,7 @@ Partial Public Class maincad
                             End If
 
                         End If
-                        pen = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
+                        pen.Color = ColorTranslator.FromOle(RGB(255, 0, 0))
                         pen.Width = 20
                         px(1) = Val(PX1)
                         px(2) = Val(PY1)
@@ -2200,7 +2203,7 @@ Partial Public Class maincad
                     PointStyleSelect()
                     Text属性移動Ｘ.Text = WX
                     Text属性移動Ｙ.Text = WY
-                    pen = New Pen(ColorTranslator.FromOle(RGB(0, 0, 255)))
+                    pen.Color = ColorTranslator.FromOle(RGB(0, 0, 255))
                     pen.Width = 80
                     px(1) = Val(WX)
                     px(2) = Val(WY)
@@ -2271,7 +2274,7 @@ Partial Public Class maincad
                 ElseIf WorkStyle = 0 Or WorkStyle = 3 Or WorkStyle = 7 Or WorkStyle = 300 Or WorkStyle = 111 Or
                        (WorkStyle > 7 And WorkStyle < 18) Or WorkStyle = 20 Or WorkStyle = 25 Or WorkStyle = 26 Or
                        WorkStyle = 27 Or WorkStyle = 28 Or WorkStyle = 29 Or WorkStyle = 30 Or WorkStyle = 34 Or
-                       (WorkStyle > 39 And WorkStyle < 60) Then
+                       (WorkStyle > 37 And WorkStyle < 69) Then
 
                     If drawFlag = True Then
                         LabelＸ座標D.Text = 0
@@ -2373,8 +2376,8 @@ Partial Public Class maincad
                                     LineCount = LineCount + 4
                                 ElseIf ItijiDataCount = 3 Then
                                     Kaku3Count = Kaku3Count + 1
-                                    Situmei = ItijiData(I2, 5)
-                                    SitumeiHyoji = ItijiData(I2, 14)
+                                    Situmei = ItijiData(1, 5)
+                                    SitumeiHyoji = ItijiData(1, 14)
                                     SankakuPaint1()
                                     For I2 = 1 To 3
                                         ItijiData(I2, 9) = Kaku3Count
@@ -2698,6 +2701,7 @@ Partial Public Class maincad
         If PointStyle = 2 Then
             KohTenSerch()
         End If
+        pen.Dispose()
         Exit Sub
 
 L44:
@@ -2708,5 +2712,6 @@ L44:
             ToolStrip1.Enabled = True
             GamenSaihyoji()
         End If
+        pen.Dispose()
     End Sub
 End Class
