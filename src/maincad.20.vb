@@ -203,6 +203,7 @@ L0:     '<<<----- V5.17改善
         End If
 L1:
         DXF_HyojiChk = False
+        StatusStrip1.Visible = True
 
         ファイルToolStripMenuItem.Enabled = True
         ' The history menu comes back only when there are history entries, matching how it is
@@ -434,6 +435,7 @@ L1:
                                         vbCr & _
                                         "読み込みしますか？" & vbCr, "確認", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
                         If MessageBox.Show("選択したファイルを、強制的に読み込みますか？" & vbCr, "確認", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
+                            旧ロック削除()
                             HAYAIMONOGATI = True
                             KanriPCname = YomikomiFileName
                         Else
@@ -451,6 +453,7 @@ L1:
                                                 vbCr & _
                                                 "読込専用で、開きますか？" & vbCr & _
                                                 "保存はできません。", "情報", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
+                            旧ロック削除()
                             HAYAIMONOGATI = False
                             KanriPCname = YomikomiFileName
                         Else
