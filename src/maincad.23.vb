@@ -26,6 +26,8 @@ Partial Public Class maincad
         ' 階毎に処理する
         For Kai = 1 To 3
             MMKai = Kai
+            flg_gairain = 0
+            flg_kabe = 0
             ' 外周ラインがあるか
             ' 階にある壁等があるか　（本当は間仕切りも含めて調べる必要あり）
             For a = 1 To LineCount

@@ -221,6 +221,23 @@ Public Class EditTests
     End Sub
 
     <Fact>
+    Public Sub A_floor_without_perimeter_is_reported_and_keeps_its_walls()
+        Dim c = {-100, -100, 4000, -100, 4000, 4000, -100, 4000, -100, -100}
+        Dim perimeter = Enumerable.Range(0, 4).Select(Function(e) New Object() {300, c(e * 2), c(e * 2 + 1), c(e * 2 + 2), c(e * 2 + 3), 0, 2, 28, 1}).ToArray()
+        Dim plan = FileTests.NewPlan(extra:=perimeter)
+        Ui.Run(Sub()
+                   Dim f = FileTests.StartFresh()
+                   FileTests.OpenByDialog(f, plan)
+                   App.Click(f.ToolStrip１階)
+                   Ui.Answer(DialogResult.Yes)
+                   App.Click(f.外周ライン外削除ToolStripMenuItem)
+                   Assert.Contains(Ui.Seen, Function(s) s.Contains("2 階の外周ラインが、入力されていません。"))
+                   Assert.Equal(2, Board.Rows(4, 2).Count)
+                   Assert.Equal(2, Board.Rows(4, 1).Count)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub View_toggles_switch_what_the_board_draws()
         Ui.Run(Sub()
                    Dim f = Board.Floor1()
