@@ -170,9 +170,10 @@ Kijun1:
         End If
 
 Kijun2:
-        ' Both points lie on axis-parallel outline lines. ZahyoGaiChk is not assigned on this
-        ' path, so it keeps the value it had before the call.
+        ' Both points lie on axis-parallel outline lines, so both count as inside or on the
+        ' outline.
         If H = 1 And M = 1 Then
+            ZahyoGaiChk = False
             Exit Sub
 
         ElseIf H = 1 Then
@@ -225,11 +226,19 @@ Kijun2:
             Cx = aaaX(N2 + 1)
             Cy = aaaY(N2 + 1)
 
-            ' Any edge with an endpoint exactly at the ray's Y is dropped whole. A vertex lying on
-            ' the ray therefore adds nothing to K from either of its edges, and horizontal edges
-            ' at that height are ignored.
+            ' An edge with an endpoint exactly at the ray's Y counts only when its other endpoint
+            ' lies above the ray, and the crossing is taken at that endpoint. Horizontal edges at
+            ' that height are ignored.
             If ZahyoY1 = By Or ZahyoY1 = Cy Then
-                GoTo Ipe1
+                If (By > ZahyoY1) = (Cy > ZahyoY1) Then
+                    GoTo Ipe1
+                End If
+                If ZahyoY1 = By Then
+                    aaaX(30) = Bx
+                Else
+                    aaaX(30) = Cx
+                End If
+                GoTo Kousa1
             End If
 
             DxBC = Cx - Bx
@@ -297,6 +306,7 @@ Kijun2:
 
             ' Strict bounds mean only crossings strictly between the point and the far end count.
             ' A point lying exactly on a sloped edge adds no crossing for that edge.
+Kousa1:
             If aaaX(30) > x1 And aaaX(30) < x2 Then
                 K = K + 1
             End If
@@ -354,10 +364,18 @@ Ipe1:
             Cx = aaaX(N2 + 1)
             Cy = aaaY(N2 + 1)
 
-            ' Edges with an endpoint at the ray's exact X are dropped, the same rule as the
-            ' horizontal rays.
+            ' An edge with an endpoint at the ray's exact X follows the same rule as the first ray,
+            ' with X in place of Y.
             If ZahyoX1 = Bx Or ZahyoX1 = Cx Then
-                GoTo Ipe2
+                If (Bx > ZahyoX1) = (Cx > ZahyoX1) Then
+                    GoTo Ipe2
+                End If
+                If ZahyoX1 = Bx Then
+                    aaaY(30) = By
+                Else
+                    aaaY(30) = Cy
+                End If
+                GoTo Kousa2
             End If
 
             DxBC = Cx - Bx
@@ -372,6 +390,8 @@ Ipe1:
                 aaaX(30) = (b1 * f1 - e1 * c1) / kai
                 aaaY(30) = (d1 * c1 - a1 * f1) / kai
             End If
+            ' A horizontal edge is met at its own Y, which the formula above can miss by rounding.
+            If By = Cy Then aaaY(30) = By
 
 
 
@@ -413,6 +433,7 @@ Ipe1:
             End If
 
             ' The ray is vertical, so the crossing is measured along Y.
+Kousa2:
             If aaaY(30) > y1 And aaaY(30) < y2 Then
                 K = K + 1
             End If
@@ -468,7 +489,15 @@ Ipe2:
             Cy = aaaY(N2 + 1)
 
             If ZahyoY1 = By Or ZahyoY1 = Cy Then
-                GoTo Ipe3
+                If (By > ZahyoY1) = (Cy > ZahyoY1) Then
+                    GoTo Ipe3
+                End If
+                If ZahyoY1 = By Then
+                    aaaX(30) = Bx
+                Else
+                    aaaX(30) = Cx
+                End If
+                GoTo Kousa3
             End If
 
             DxBC = Cx - Bx
@@ -524,6 +553,7 @@ Ipe2:
             End If
 
             ' x2 here is point 1's X, so only crossings between -100000 and the point count.
+Kousa3:
             If aaaX(30) > x1 And aaaX(30) < x2 Then
                 K = K + 1
             End If
@@ -576,7 +606,15 @@ Ipe3:
             Cy = aaaY(N2 + 1)
 
             If ZahyoX1 = Bx Or ZahyoX1 = Cx Then
-                GoTo Ipe4
+                If (Bx > ZahyoX1) = (Cx > ZahyoX1) Then
+                    GoTo Ipe4
+                End If
+                If ZahyoX1 = Bx Then
+                    aaaY(30) = By
+                Else
+                    aaaY(30) = Cy
+                End If
+                GoTo Kousa4
             End If
 
             DxBC = Cx - Bx
@@ -591,6 +629,7 @@ Ipe3:
                 aaaX(30) = (b1 * f1 - e1 * c1) / kai
                 aaaY(30) = (d1 * c1 - a1 * f1) / kai
             End If
+            If By = Cy Then aaaY(30) = By
 
 
 
@@ -631,6 +670,7 @@ Ipe3:
                 End If
             End If
 
+Kousa4:
             If aaaY(30) > y1 And aaaY(30) < y2 Then
                 K = K + 1
             End If
@@ -691,8 +731,17 @@ Ena1:
             Cx = aaaX(N2 + 1)
             Cy = aaaY(N2 + 1)
 
+            ' The same vertex rule as for point 1's first ray.
             If ZahyoY2 = By Or ZahyoY2 = Cy Then
-                GoTo Ipe5
+                If (By > ZahyoY2) = (Cy > ZahyoY2) Then
+                    GoTo Ipe5
+                End If
+                If ZahyoY2 = By Then
+                    aaaX(30) = Bx
+                Else
+                    aaaX(30) = Cx
+                End If
+                GoTo Kousa5
             End If
 
             DxBC = Cx - Bx
@@ -745,6 +794,7 @@ Ena1:
                 End If
             End If
 
+Kousa5:
             If aaaX(30) > x1 And aaaX(30) < x2 Then
                 K = K + 1
             End If
@@ -792,9 +842,17 @@ Ipe5:
             Cx = aaaX(N2 + 1)
             Cy = aaaY(N2 + 1)
 
-            ' Edges with an endpoint at point 2's exact X are dropped for this vertical ray.
+            ' Edges with an endpoint at point 2's exact X follow the same rule, with X in place of Y.
             If ZahyoX2 = Bx Or ZahyoX2 = Cx Then
-                GoTo Ipe6
+                If (Bx > ZahyoX2) = (Cx > ZahyoX2) Then
+                    GoTo Ipe6
+                End If
+                If ZahyoX2 = Bx Then
+                    aaaY(30) = By
+                Else
+                    aaaY(30) = Cy
+                End If
+                GoTo Kousa6
             End If
             DxBC = Cx - Bx
             DyBC = Cy - By
@@ -808,6 +866,7 @@ Ipe5:
                 aaaX(30) = (b1 * f1 - e1 * c1) / kai
                 aaaY(30) = (d1 * c1 - a1 * f1) / kai
             End If
+            If By = Cy Then aaaY(30) = By
 
             If aaaX(N2) = aaaX(N2 + 1) Then
                 If aaaY(N2) <= aaaY(N2 + 1) And aaaY(N2) <= aaaY(30) And aaaY(30) <= aaaY(N2 + 1) Then
@@ -847,6 +906,7 @@ Ipe5:
                 End If
             End If
 
+Kousa6:
             If aaaY(30) > y1 And aaaY(30) < y2 Then
                 K = K + 1
             End If
@@ -893,7 +953,15 @@ Ipe6:
             Cy = aaaY(N2 + 1)
 
             If ZahyoY2 = By Or ZahyoY2 = Cy Then
-                GoTo Ipe7
+                If (By > ZahyoY2) = (Cy > ZahyoY2) Then
+                    GoTo Ipe7
+                End If
+                If ZahyoY2 = By Then
+                    aaaX(30) = Bx
+                Else
+                    aaaX(30) = Cx
+                End If
+                GoTo Kousa7
             End If
 
             DxBC = Cx - Bx
@@ -946,6 +1014,7 @@ Ipe6:
                 End If
             End If
 
+Kousa7:
             If aaaX(30) > x1 And aaaX(30) < x2 Then
                 K = K + 1
             End If
@@ -994,7 +1063,15 @@ Ipe7:
             Cy = aaaY(N2 + 1)
 
             If ZahyoX2 = Bx Or ZahyoX2 = Cx Then
-                GoTo Ipe8
+                If (Bx > ZahyoX2) = (Cx > ZahyoX2) Then
+                    GoTo Ipe8
+                End If
+                If ZahyoX2 = Bx Then
+                    aaaY(30) = By
+                Else
+                    aaaY(30) = Cy
+                End If
+                GoTo Kousa8
             End If
 
             DxBC = Cx - Bx
@@ -1009,6 +1086,7 @@ Ipe7:
                 aaaX(30) = (b1 * f1 - e1 * c1) / kai
                 aaaY(30) = (d1 * c1 - a1 * f1) / kai
             End If
+            If By = Cy Then aaaY(30) = By
 
             If aaaX(N2) = aaaX(N2 + 1) Then
                 If aaaY(N2) <= aaaY(N2 + 1) And aaaY(N2) <= aaaY(30) And aaaY(30) <= aaaY(N2 + 1) Then
@@ -1047,6 +1125,7 @@ Ipe7:
                 End If
             End If
 
+Kousa8:
             If aaaY(30) > y1 And aaaY(30) < y2 Then
                 K = K + 1
             End If
