@@ -20,6 +20,8 @@ Partial Public Class maincad
         ' Row 0 is unused. Rows from 1 hold x, y and the distance from the cursor of each hit.
         Dim TanTenPnt(200, 2)
         Dim ni, Tno As Integer
+        Dim CurX, CurY As Object
+        CurX = WX : CurY = WY
 
 RETRY:
         ' Each Kaisu searches the DxfData of the same number first, then one adjacent floor chosen
@@ -80,9 +82,9 @@ SEARCHEND1:
                         End If
                     End If
                 Next
-                ' When 一般バックデータ表示 is checked, the plan-line search follows. By then WX/WY have
-                ' already moved to the background snap, so that search is centred on the snapped
-                ' point. TantenCount and TanTen carry over into it.
+                ' When 一般バックデータ表示 is checked, the plan-line search follows. WX/WY are set
+                ' back to the cursor there, so that search and its distances are cursor-based.
+                ' TantenCount and TanTen carry over into it.
                 TanTenChk = True : If 一般バックデータ表示ToolStripMenuItem.Checked Then GoTo 一般表示 Else Exit Sub
             ElseIf Kaisu = 2 Then
                 If DxfData2count > 0 Then
@@ -190,10 +192,10 @@ SEARCHEND3:
             End If
         ElseIf 一般表示ToolStripMenuItem.Checked Then
 一般表示:
+            WX = CurX : WY = CurY
 
-            ' With no plan lines this returns at once: temporary lines are not searched and no
-            ' beep sounds.
-            If LineCount = 0 Then Exit Sub
+            ' With no plan lines this skips straight to the temporary-line search.
+            If LineCount = 0 Then GoTo 自動端点取り終了
             For ni = 1 To LineCount
                 ' Jumps to TanTenCheckEnd, which sits just before Next. Both endpoints of a type 1
                 ' line are skipped while 補助線表示 is unchecked.
@@ -352,9 +354,10 @@ SEARCHEND:
             TanTenChk = True
 
 自動端点取り終了:
-            ' Temporary lines are searched even after a plan-line snap, around the already snapped
-            ' WX/WY. Their candidates are appended after the earlier ones, and the loop at
-            ' SEARCHEND4 compares all of them.
+            ' Temporary lines are searched around the cursor too, even after a snap. Their
+            ' candidates are appended after the earlier ones, and the loop at SEARCHEND4 compares
+            ' all of them.
+            WX = CurX : WY = CurY
             If ItijiDataCount <> 0 Then
                 For ni = 1 To ItijiDataCount
                     For Tno = 1 To 2
@@ -417,10 +420,9 @@ SEARCHEND:
             If TantenCount = 0 And TanTen = 0 Then GoTo TanTenChkEND
 SEARCHEND4:
             For ni = 1 To TantenCount
-                ' TanTen = 0 means no point was picked yet. Once an earlier step gave a snap, a
-                ' temporary-line candidate must be strictly nearer to replace it, instead of
-                ' taking over as the first entry.
-                If ni = 1 And TanTen = 0 Then
+                ' The earlier candidates come first, so a temporary-line candidate must be
+                ' strictly nearer to replace an earlier snap.
+                If ni = 1 Then
                     WX = TanTenPnt(ni, 0) : WY = TanTenPnt(ni, 1) : TanTen = TanTenPnt(ni, 2)
                 Else
                     If TanTen > TanTenPnt(ni, 2) Then
