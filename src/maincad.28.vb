@@ -183,7 +183,7 @@ L3:
 
             If LineCount > 0 Then
                 For ii = 1 To LineCount
-                    For jj = 1 To 8
+                    For jj = 0 To 8
                         WorkLine(ii, jj) = CadData(ii, jj)
                     Next jj
                 Next ii
@@ -192,7 +192,7 @@ L3:
 
             If ItijiDataCount <> 0 Then
                 For ii = 1 To ItijiDataCount
-                    For jj = 1 To 8
+                    For jj = 0 To 8
                         ' Temporary lines are appended after the drawn lines, so they are paired
                         ' with those too.
                         WorkLine(LineCount + ii, jj) = ItijiData(ii, jj)
