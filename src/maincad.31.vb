@@ -195,12 +195,15 @@ KakuHit:
                 ' WorkStyle 1 blanks the room with white. WorkStyle 6 draws on g, and WorkStyle 4
                 ' or 5 draws on gM.
                 If WorkStyle = 1 Then
+                    oBrush.Dispose()
                     oBrush = New SolidBrush(Color.White)
                     g.FillRectangle(oBrush, t1)
 
                 ElseIf WorkStyle = 6 Then                               '輪郭線作成
+                    oBrush.Dispose()
                     oBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 204, 255)))
                     g.FillRectangle(oBrush, t1)
+                    oPen.Dispose()
                     oPen = New Pen(ColorTranslator.FromOle(RGB(255, 0, 255)))
                     g.DrawRectangle(oPen, t1)
 
@@ -209,6 +212,7 @@ KakuHit:
                         ' negated below. The second ScaleTransform(1, -1) undoes the flip, so the
                         ' two calls must stay paired.
                         g.ScaleTransform(1, -1)
+                        oBrush.Dispose()
                         oBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 255)))
                         '中央部
                         Dim s As SizeF = g.MeasureString(Heyamei, oFont, 3000, stringFormat)
@@ -221,6 +225,7 @@ KakuHit:
 
                     ElseIf WorkSentakuSyile = 6 Then
                         g.ScaleTransform(1, -1)
+                        oBrush.Dispose()
                         oBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 255)))
                         '中央部
                         Heyamei = "h=" & Heyamei
@@ -232,13 +237,16 @@ KakuHit:
                     End If
 
                 ElseIf WorkStyle = 4 Or WorkStyle = 5 Then                '立断面作図
+                    oBrush.Dispose()
                     oBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 204, 255)))
                     gM.FillRectangle(oBrush, t1)
+                    oPen.Dispose()
                     oPen = New Pen(ColorTranslator.FromOle(RGB(255, 0, 255)))
                     gM.DrawRectangle(oPen, t1)
 
                     If WorkSentakuSyile = 0 Then
                         gM.ScaleTransform(1, -1)
+                        oBrush.Dispose()
                         oBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 255)))
                         '中央部
                         Dim s As SizeF = gM.MeasureString(Heyamei, oFont, 3000, stringFormat)
@@ -249,6 +257,7 @@ KakuHit:
 
                     ElseIf WorkSentakuSyile = 6 Then
                         gM.ScaleTransform(1, -1)
+                        oBrush.Dispose()
                         oBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 255)))
                         '中央部
                         Heyamei = "h=" & Heyamei
@@ -262,6 +271,10 @@ KakuHit:
                 ' ItijiDataCount is 4 whatever dd counted. This also holds in WorkStyle 6, where
                 ' no lines are copied.
                 ItijiDataCount = 4
+                oBrush.Dispose()
+                oPen.Dispose()
+                stringFormat.Dispose()
+                oFont.Dispose()
                 Exit Sub
             End If
         Next
@@ -269,5 +282,9 @@ KakuHit:
         ' count are cleared.
         SentakuKaku4Count = 0
         ItijiDataCount = 0
+        oBrush.Dispose()
+        oPen.Dispose()
+        stringFormat.Dispose()
+        oFont.Dispose()
     End Sub
 End Class
