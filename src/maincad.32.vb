@@ -68,12 +68,6 @@ Partial Public Class maincad
                                 aaaY(2) = Val(CadData(i, 2))
                             End If
 
-                            Situmei = CadData(i, 5)
-                            SitumeiHyoji = CadData(i, 14)    '2017/11/03追加
-                            YukaZokuSei = CadData(i, 15)
-                            SentakuZumiChk = True
-                            Situmei2 = CadData(i, 5)
-
                             'エリア内にカーソルがある場合、
                             WX1(0) = -100000  '矩形の開始点Ｘ座標（ワールド座標系)
                             WY1(0) = WY   '     Ｙ座標(ワールド座標系） 
@@ -179,6 +173,11 @@ SPLITCROSSYUKA2:
                                         Else
                                             GoTo NEXTGC1000_1
                                         End If
+                                        Situmei = CadData(i, 5)
+                                        SitumeiHyoji = CadData(i, 14)    '2017/11/03追加
+                                        YukaZokuSei = CadData(i, 15)
+                                        SentakuZumiChk = True
+                                        Situmei2 = CadData(i, 5)
                                         If WorkStyle = 6 Or WorkStyle = 110 Then   '複合多角形作成中の垂直3角形作成
                                             ' Only the triangle number is recorded in these work
                                             ' styles; no rows are moved.
