@@ -309,10 +309,10 @@ TugiKaku:
         For i = 1 To LineCount
 
             If CadData(i, 8) = Kaisu And CadData(i, 0) = 7 Then
-                wxx1 = CadData(i, 1) - 60
-                wyy1 = CadData(i, 2) - 60
-                wxx2 = CadData(i, 3) + 60
-                wyy2 = CadData(i, 4) + 60
+                wxx1 = CadData(i, 1)
+                wyy1 = CadData(i, 2)
+                wxx2 = CadData(i, 3)
+                wyy2 = CadData(i, 4)
 
                 Dim bnxx1, bnxx2, bnyy1, bnyy2 As Object
 
@@ -334,7 +334,7 @@ TugiKaku:
                 End If
 
                 ' Points exactly on the widened border do not count as a hit.
-                If bnxx1 < WX And WX < bnxx2 And bnyy1 < WY And WY < bnyy2 Then
+                If bnxx1 - 60 < WX And WX < bnxx2 + 60 And bnyy1 - 60 < WY And WY < bnyy2 + 60 Then
                     For j = 0 To 29
                         ItijiData(1, j) = CadData(i, j)
                         CadData(i, j) = 0
