@@ -27,7 +27,7 @@ Partial Public Class maincad
             If WorkLine = 0 Then Console.Beep()
             WWorkLine = WorkLine
 
-            If WorkStyle = 6 Then
+            If WorkStyle = 6 And WorkLine > 0 Then
                 '   通り芯入力中にライン選択 (ラインは中止点で選択)
                 WWorkLine = WorkLine
 
@@ -168,8 +168,8 @@ LABEL_FENCE1:
         Pen1.DashStyle = Drawing2D.DashStyle.Solid
 
         ' Types 41 and 12 get no highlight at all.
-        If CadData(KabeNumber, 0) = 41 Then Exit Sub
-        If CadData(KabeNumber, 0) = 12 Then Exit Sub
+        If CadData(KabeNumber, 0) = 41 Then GoTo LABEL_END
+        If CadData(KabeNumber, 0) = 12 Then GoTo LABEL_END
 
         If CadData(KabeNumber, 27) <> 58 And CadData(KabeNumber, 27) <> 59 Then      '2002.4.5 窓、掃出し
             ' With TaiShindanKOHO 3 the thick line is skipped, but the strength label is still
@@ -192,13 +192,13 @@ LABEL_FENCE1:
             If Val(CadData(KabeNumber, 1)) = Val(CadData(KabeNumber, 3)) Then
                 ' Windows and sweep-outs are outlined as a box 130 wide, centred on the line.
                 rec1.X = tenn(1) - 65
-                rec1.Y = tenn(2)
+                rec1.Y = Math.Min(tenn(2), tenn(4))
                 rec1.Width = 130
                 rec1.Height = Math.Abs(tenn(2) - tenn(4))
                 g.DrawRectangle(Pen1, rec1)
 
             ElseIf Val(CadData(KabeNumber, 2)) = Val(CadData(KabeNumber, 4)) Then   'Y1=Y2なら   傾斜してなければ四角で表示
-                rec1.X = tenn(1)
+                rec1.X = Math.Min(tenn(1), tenn(3))
                 rec1.Y = tenn(2) - 65
                 rec1.Width = Math.Abs(tenn(1) - tenn(3))
                 rec1.Height = 130
@@ -292,6 +292,7 @@ LABEL_SUB:
             FontSize = 220
             If scaleFactor > 0.04 Then FontSize = Fix(8.8 / scaleFactor)
 
+            f.Dispose()
             f = New Font("ＭＳ Ｐゴシック", FontSize, FontStyle.Regular)
             ' Text is drawn with Y flipped so it reads upright, which is why every text Y below is
             ' negated. The flip at the end restores the transform, so no branch may return before
@@ -355,8 +356,15 @@ LABEL_SUB:
 
             g.ScaleTransform(1, -1)
             '表示用文字のフォントサイズ'
+            f.Dispose()
             f = New Font("ＭＳ ゴシック", FontSize, FontStyle.Regular)
         End If
+
+LABEL_END:
+        Pen1.Dispose()
+        BC.Dispose()
+        styycd1.Dispose()
+        f.Dispose()
 
     End Sub
 End Class
