@@ -43,7 +43,7 @@ Partial Public Class maincad
         Dim myPen As New Pen(ColorTranslator.FromOle(RGB(255, 0, 255)))
 
         ' With no rows there is nothing to search, and the loops below would run empty.
-        If LineCount = 0 Then Exit Sub
+        If LineCount = 0 Then myBrush.Dispose() : myPen.Dispose() : Exit Sub
         Dim i As Integer
 
         GamenSaihyoji()
@@ -60,6 +60,8 @@ Partial Public Class maincad
                     If CadData(i, 0) = ItijiData(WorkLine, 0) And CadData(i, 8) = ItijiData(WorkLine, 8) Then
                         If CadData(i, 1) = ItijiData(WorkLine, 1) And CadData(i, 2) = ItijiData(WorkLine, 2) Then
                             Console.Beep()
+                            myBrush.Dispose()
+                            myPen.Dispose()
                             Exit Sub
                         End If
                     End If
@@ -80,7 +82,7 @@ Partial Public Class maincad
                     CadData(x, 7) = 5
                     ten(1) = Int(Val(CadData(x, 1)))
                     ten(2) = Int(Val(CadData(x, 2)))
-                    g.FillRectangle(myBrush, ten(1) - 80, ten(2) - 80, 200, 200)
+                    g.FillRectangle(myBrush, ten(1) - 80, ten(2) - 80, 160, 160)
                     myPen.Width = 40
                     g.DrawRectangle(myPen, ten(1) - 100, ten(2) - 100, 200, 200)
 
@@ -96,11 +98,13 @@ Partial Public Class maincad
                 End If
             Next x
             ' If the loop ran to the end, x is LineCount + 1, meaning no point matched.
-            If x > LineCount Then Exit Sub
+            If x > LineCount Then myBrush.Dispose() : myPen.Dispose() : Exit Sub
             属性編集ToolStripMenuItem.Enabled = True
             SentakuZumiChk = True
             WorkLine = 0
         End If
+        myBrush.Dispose()
+        myPen.Dispose()
     End Sub
     ''' <summary>
     ''' Undoes point selection by giving selected kind 6 and kind 400 rows their unselected colour
@@ -117,7 +121,7 @@ Partial Public Class maincad
                 CadData(x, 7) = 26
                 ten(1) = Int(Val(CadData(x, 1)))
                 ten(2) = Int(Val(CadData(x, 2)))
-                myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(0, 153, 153)))
+                myBrush.Color = ColorTranslator.FromOle(RGB(0, 153, 153))
                 ' The 160 square is centred on the point, reaching 80 either side.
                 g.FillRectangle(myBrush, ten(1) - 80, ten(2) - 80, 160, 160)
 
@@ -127,11 +131,12 @@ Partial Public Class maincad
 
                 ten(1) = Int(Val(CadData(x, 1)))
                 ten(2) = Int(Val(CadData(x, 2)))
-                myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 255)))
+                myBrush.Color = ColorTranslator.FromOle(RGB(0, 0, 255))
                 ' The 200 circle is centred on the point, reaching 100 either side.
                 g.FillEllipse(myBrush, ten(1) - 100, ten(2) - 100, 200, 200)
             End If
         Next x
+        myBrush.Dispose()
     End Sub
     Private Sub YukaSentaku()
         Dim i As Integer
@@ -300,12 +305,12 @@ ex1:
 
         For x = 1 To LineCount
             If Val(CadData(x, 8)) = Kaisu And Val(CadData(x, 0)) = 74 Then
-                ' The hit test uses column 1 to 3 and 2 to 4 as low to high, widened by 60 on each
-                ' side.
-                wxx1 = Val(CadData(x, 1)) - 60
-                wyy1 = Val(CadData(x, 2)) - 60
-                wxx2 = Val(CadData(x, 3)) + 60
-                wyy2 = Val(CadData(x, 4)) + 60
+                ' The hit test spans columns 1 and 3 and columns 2 and 4 from the lower to the
+                ' higher value, widened by 60 on each side.
+                wxx1 = Math.Min(Val(CadData(x, 1)), Val(CadData(x, 3))) - 60
+                wyy1 = Math.Min(Val(CadData(x, 2)), Val(CadData(x, 4))) - 60
+                wxx2 = Math.Max(Val(CadData(x, 1)), Val(CadData(x, 3))) + 60
+                wyy2 = Math.Max(Val(CadData(x, 2)), Val(CadData(x, 4))) + 60
                 If wxx1 < WX And WX < wxx2 And wyy1 < WY And WY < wyy2 Then
 
                     CadData(x, 7) = 5
@@ -327,9 +332,9 @@ ex1:
                     dpicf.Width = Int(Math.Abs(Val(CadData(x, 1)) - Val(CadData(x, 3)))) + 120
                     dpicf.Height = Int(Math.Abs(Val(CadData(x, 2)) - Val(CadData(x, 4)))) + 120
 
-                    myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 204, 255)))
+                    myBrush.Color = ColorTranslator.FromOle(RGB(255, 204, 255))
                     g.FillRectangle(myBrush, dpicf)
-                    myPen = New Pen(ColorTranslator.FromOle(RGB(255, 0, 255)))
+                    myPen.Color = ColorTranslator.FromOle(RGB(255, 0, 255))
                     g.DrawRectangle(myPen, dpicf)
 
 
@@ -351,6 +356,8 @@ ex1:
         属性編集ToolStripMenuItem.Enabled = True
         SentakuZumiChk = True
 ex1:
+        myBrush.Dispose()
+        myPen.Dispose()
     End Sub
     ''' <summary>
     ''' Resets every row of kind 7, selected or not.
