@@ -163,6 +163,7 @@ Partial Public Class maincad
                         ' columns 0-29 are moved and the row is zeroed, so its type becomes 0,
                         ' which no filter above accepts.
                         If WorkStyle = 112 Then
+                            If Val(CadData(CutLine, 7)) = 5 Then GoTo CutEriaKotenSerch
                             ItijiDataCount += 1
                             CadData(CutLine, 7) = 5
                             If WWorkLine = 0 Then WWorkLine = CutLine
@@ -249,6 +250,7 @@ CutEriaKotenSerch:
                                 HyojiStr.Height = Int(Abs(Val(wyy1) - Val(wyy2)))
                                 If 床入力時塗床表示ToolStripMenuItem.Checked Then
                                     ' Only column 15 of the fourth line chooses the fill.
+                                    myBrush.Dispose()
                                     If CadData(LineIti, 15) = 1 Then
                                         myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(215, 215, 255)))
                                     ElseIf CadData(LineIti, 15) = 2 Then
@@ -258,6 +260,7 @@ CutEriaKotenSerch:
                                     End If
                                     g.FillRectangle(myBrush, HyojiStr)
                                 End If
+                                pen1.Dispose()
                                 pen1 = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
                                 g.DrawRectangle(pen1, HyojiStr)
                                 Heyamei = CadData(LineIti, 5)
@@ -272,6 +275,7 @@ CutEriaKotenSerch:
                                 ' is placed at -y. The second ScaleTransform restores the
                                 ' transform, so the two calls must stay paired.
                                 g.ScaleTransform(1.0F, -1.0F)
+                                myBrush.Dispose()
                                 myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(51, 0, 204)))
                                 HyojiTen(1) = Int((Val(wxx1) + Val(wxx2)) / 2)
                                 HyojiTen(2) = Int((Val(wyy1) + Val(wyy2)) / 2)
@@ -297,6 +301,10 @@ CutEriaKotenSerch:
 NextCLine:
             Next
         End If
+        myBrush.Dispose()
+        pen1.Dispose()
+        f.Dispose()
+        fo.Dispose()
     End Sub
 
     ''' <summary>
@@ -319,6 +327,7 @@ NextCLine:
                 End If
             Next
         End If
+        pen1.Dispose()
 
     End Sub
 
@@ -343,6 +352,7 @@ NextCLine:
                 g.DrawLine(pen1, GaisyTen(1), GaisyTen(2), GaisyTen(3), GaisyTen(4))
             Next
         End If
+        pen1.Dispose()
 
     End Sub
 
