@@ -17,6 +17,7 @@ Partial Public Class maincad
 		xp(4) = Int(SankakuY(1))
 		
 		g.DrawLine(myPen, xp(1), xp(2), xp(3), xp(4))
+		myPen.Dispose()
 		
 	End Sub
 	
