@@ -55,6 +55,7 @@ Partial Public Class maincad
                 ' wxx1/wxx2/wyy1/wyy2 is only valid once pp is 1, because those fields still hold
                 ' the previous region's values.
                 pp = 0
+                st1 = ""
 
                 For kk = 1 To LineCount
                     ' A line belongs to the region when column 9 matches the region, column 8
@@ -63,6 +64,8 @@ Partial Public Class maincad
 
                         ' Colour is set per line. The label is drawn with the brush of the last
                         ' matching line.
+                        pen1.Dispose()
+                        brushA1.Dispose()
                         If Val(CadData(kk, 7)) = 5 Then
                             pen1 = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
                             brushA1 = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
@@ -138,9 +141,9 @@ Partial Public Class maincad
 
                         End If
 
-                        ' st1 is not cleared per region. The label comes from the last matching
-                        ' line that has a value from 1 to 17. Any other value leaves the previous
-                        ' label, which may be another region's. A value of 17 gives no label.
+                        ' st1 is cleared per region. The label comes from the last matching
+                        ' line that has a value from 1 to 17. Any other value leaves the label
+                        ' set by an earlier line of this region. A value of 17 gives no label.
                         If Val(CadData(kk, 10)) = 1 Then st1 = "①"  '带筋番号
                         If Val(CadData(kk, 10)) = 2 Then st1 = "②"
                         If Val(CadData(kk, 10)) = 3 Then st1 = "③"
@@ -176,6 +179,7 @@ Partial Public Class maincad
                     If scaleFactor > 0.04 Then
                         fontsize = CInt(Fix(20 / scaleFactor))    '20
                     End If
+                    myFont.Dispose()
                     myFont = New Font("ＭＳ ゴシック", fontsize, FontStyle.Bold)
 
                     ' Centre of the box. Example: x from 1000 to 3001 gives Int(4001 / 2) = 2000.
@@ -200,11 +204,14 @@ Partial Public Class maincad
             ' stay visible.
             For ii = 1 To YukaGoseiCount
                 pp = 0
+                st1 = ""
 
                 For kk = 1 To LineCount
                     If (Val(CadData(kk, 9)) = ii And Val(CadData(kk, 8)) = Kaisu And Val(CadData(kk, 0)) = 13 And Val(CadData(kk, 7)) = 5) Then
 
                         ' The colour is fixed because the filter admits only column 7 = 5.
+                        pen1.Dispose()
+                        brushA1.Dispose()
                         pen1 = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
                         brushA1 = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
 
@@ -299,6 +306,7 @@ Partial Public Class maincad
                     If scaleFactor > 0.04 Then
                         fontsize = CInt(Fix(20 / scaleFactor))    '20
                     End If
+                    myFont.Dispose()
                     myFont = New Font("ＭＳ ゴシック", fontsize, FontStyle.Bold)
 
                     PX(1) = CInt(Int((Val(wxx1) + Val(wxx2)) / 2))
@@ -315,6 +323,11 @@ Partial Public Class maincad
             Next ii
 
         End If
+
+        pen1.Dispose()
+        brushA1.Dispose()
+        myFont.Dispose()
+        SF.Dispose()
 
     End Sub
 
