@@ -26,6 +26,7 @@ Partial Public Class maincad
 				End If
 			Next i
 		End If
+		AsPen.Dispose()
 	End Sub
 	Private Sub HeyaSyokyoHiHyoji1()
 		Dim i As Integer
@@ -46,6 +47,7 @@ Partial Public Class maincad
 				End If
 			Next i
 		End If
+		AsPen.Dispose()
 	End Sub
 	Private Sub HeyaSyokyoHiHyoji2()
 		Dim i As Integer
@@ -66,6 +68,7 @@ Partial Public Class maincad
 				End If
 			Next i
 		End If
+		AsPen.Dispose()
 	End Sub
 	Private Sub HeyaSyokyoHiHyoji3()
 		'ＲＣの上下柱　壁の開口を隠す下線
@@ -97,6 +100,7 @@ Partial Public Class maincad
 				End If
 			Next i
 		End If
+		AsPen.Dispose()
 	End Sub
 	Private Sub HeyaHiHyoji()
 		Dim mMoji As String = ""
@@ -109,7 +113,7 @@ Partial Public Class maincad
 		
 		MrColor = System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204))
 		AsPen = New System.Drawing.Pen(MrColor)
-		If LineCount = 0 Then Exit Sub
+		If LineCount = 0 Then AsPen.Dispose() : Exit Sub
 		For i = 1 To LineCount
 			If Val(CadData(i, 8)) = Kaisu Then
 				' In mode 5, types 2 and 5 are drawn 30 wide, solid blue, or dotted gray when
@@ -121,6 +125,7 @@ Partial Public Class maincad
 					If (Val(CadData(i, 0)) = 2 Or Val(CadData(i, 0)) = 5) And Val(CadData(i, 5)) = 0 Then mMoji = CadData(i, 5)
 					If (Val(CadData(i, 0)) = 2 Or Val(CadData(i, 0)) = 5) And mMoji <> "Bal" Then
 						'部分塗りつぶしＯＦＦ
+						AsPen.Dispose()
 						AsPen = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
 						AsPen.Width = 30
 						AsPen.DashStyle = System.Drawing.Drawing2D.DashStyle.Solid
@@ -130,6 +135,7 @@ Partial Public Class maincad
 						g.DrawLine(AsPen, X(1), X(2), X(3), X(4))
 					ElseIf (Val(CadData(i, 0)) = 2 Or Val(CadData(i, 0)) = 5) And mMoji = "Bal" Then
 						'部分塗りつぶしＯＮ
+						AsPen.Dispose()
 						AsPen = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(100, 100, 100)))
 						AsPen.Width = 30
 						AsPen.DashStyle = System.Drawing.Drawing2D.DashStyle.Dot
@@ -140,6 +146,7 @@ Partial Public Class maincad
 					End If
 				Else
 					If Val(CadData(i, 0)) = 2 Or Val(CadData(i, 0)) = 5 Then
+						AsPen.Dispose()
 						AsPen = New System.Drawing.Pen(MrColor)
 						AsPen.DashStyle = System.Drawing.Drawing2D.DashStyle.Solid
 						For p = 1 To 4
@@ -150,6 +157,7 @@ Partial Public Class maincad
 				End If
 			End If
 		Next i
+		AsPen.Dispose()
 	End Sub
 	Private Sub HeyaHiHyoji2()
 		Dim i As Integer
@@ -161,7 +169,7 @@ Partial Public Class maincad
 		AsPen = New System.Drawing.Pen(MrColor)
 		' Only floor 1 overlays the outline of floor 2, which is fixed here. Floors 2 and up show
 		' no next-floor overlay.
-		If Kaisu >= 2 Then Exit Sub
+		If Kaisu >= 2 Then AsPen.Dispose() : Exit Sub
 		If LineCount <> 0 Then
 			For i = 1 To LineCount
 				If Val(CadData(i, 8)) = 2 And (Val(CadData(i, 0)) = 2 Or Val(CadData(i, 0)) = 5) Then
@@ -172,6 +180,7 @@ Partial Public Class maincad
 				End If
 			Next i
 		End If
+		AsPen.Dispose()
 	End Sub
 	Private Sub DXFHeyaHyoji()
 		Dim mMoji As String = ""
@@ -230,6 +239,8 @@ Partial Public Class maincad
 						' above it. For example, height 300 at 0.08 gives Fix(300 * 0.04 / 0.08) =
 						' 150.
 						If scaleFactor > 0.04 Then WsZ = Fix(WsZ * 0.04 / scaleFactor)
+						If WsZ < 1 Then WsZ = 1
+						WsSuB.Dispose()
 						WsSuB = New System.Drawing.Font("ＭＳ Ｐゴシック", WsZ, System.Drawing.FontStyle.Regular)
 						mMoji = DxfData1(i, 6)
 						For p = 1 To 2
@@ -272,6 +283,8 @@ Partial Public Class maincad
 						g.ScaleTransform(1, -1)
 						WsZ = Int(Val(DxfData2(i, 3)))
 						If scaleFactor > 0.04 Then WsZ = Fix(WsZ * 0.04 / scaleFactor)
+						If WsZ < 1 Then WsZ = 1
+						WsSuB.Dispose()
 						WsSuB = New System.Drawing.Font("ＭＳ Ｐゴシック", WsZ, System.Drawing.FontStyle.Regular)
 						mMoji = DxfData2(i, 6)
 						For p = 1 To 2
@@ -309,6 +322,8 @@ Partial Public Class maincad
 						g.ScaleTransform(1, -1)
 						WsZ = Int(Val(DxfData3(i, 3)))
 						If scaleFactor > 0.04 Then WsZ = Fix(WsZ * 0.04 / scaleFactor)
+						If WsZ < 1 Then WsZ = 1
+						WsSuB.Dispose()
 						WsSuB = New System.Drawing.Font("ＭＳ Ｐゴシック", WsZ, System.Drawing.FontStyle.Regular)
 						mMoji = DxfData3(i, 6)
 						For p = 1 To 2
@@ -323,5 +338,9 @@ Partial Public Class maincad
 				Next i
 			End If
 		End If
+		WsSuB.Dispose()
+		AsPen.Dispose()
+		AsBrush.Dispose()
+		WsTranFormat.Dispose()
 	End Sub
 End Class
