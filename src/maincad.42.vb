@@ -33,6 +33,10 @@ Partial Public Class maincad
         If RadioButton下階.Checked Then
             k = Kaisu - 1
         ElseIf RadioButton当階.Checked Then
+            myFont.Dispose()
+            ss.Dispose()
+            SoildBrush1.Dispose()
+            sf.Dispose()
             Exit Sub
         ElseIf RadioButton上階.Checked Then
             k = Kaisu + 1
@@ -76,6 +80,8 @@ Partial Public Class maincad
                         If scaleFactor > 0.04 Then
                             n = Fix(n * 0.04 / scaleFactor)
                         End If
+                        If n < 1 Then n = 1
+                        myFont.Dispose()
                         myFont = New System.Drawing.Font("ＭＳ Ｐゴシック", n, System.Drawing.FontStyle.Regular)
                         text = DxfData1(ST, 6)
                         For j = 1 To 2
@@ -121,6 +127,8 @@ Partial Public Class maincad
                         If scaleFactor > 0.04 Then
                             n = Fix(n * 0.04 / scaleFactor)
                         End If
+                        If n < 1 Then n = 1
+                        myFont.Dispose()
                         myFont = New System.Drawing.Font("ＭＳ Ｐゴシック", n, System.Drawing.FontStyle.Regular)
                         text = DxfData2(ST, 6)
                         For j = 1 To 2
@@ -162,6 +170,8 @@ Partial Public Class maincad
                         If scaleFactor > 0.04 Then
                             n = Fix(n * 0.04 / scaleFactor)
                         End If
+                        If n < 1 Then n = 1
+                        myFont.Dispose()
                         myFont = New System.Drawing.Font("ＭＳ Ｐゴシック", n, System.Drawing.FontStyle.Regular)
                         text = DxfData3(ST, 6)
                         For j = 1 To 2
@@ -180,6 +190,10 @@ Partial Public Class maincad
             End If
         End If
 
+        myFont.Dispose()
+        ss.Dispose()
+        SoildBrush1.Dispose()
+        sf.Dispose()
 
     End Sub
 
