@@ -238,6 +238,9 @@ Partial Public Class maincad
 
 
 end_sub:
+        Brushy.Dispose()
+        fontH.Dispose()
+        drawFormat.Dispose()
 
     End Sub
 #End Region
