@@ -37,7 +37,7 @@ Partial Public Class maincad
             KaiTar = Kaisu
         End If
         ' This check comes after the floor is chosen, and it gates all the drawing below.
-        If 部屋名表示ToolStripMenuItem.Checked = False Then Exit Sub
+        If 部屋名表示ToolStripMenuItem.Checked = False Then Br1.Dispose() : fnt1.Dispose() : sf.Dispose() : Exit Sub
 
         If LineCount > 0 And Kaku4Count > 0 Then
             For J = 1 To Kaku4Count
@@ -199,6 +199,9 @@ Partial Public Class maincad
             Next
         End If
 
+        Br1.Dispose()
+        fnt1.Dispose()
+        sf.Dispose()
     End Sub
     ''' <summary>
     ''' Draws every row with column 0 equal to 2 or 5 as a grey line from (column 1, column 2) to
@@ -221,5 +224,6 @@ Partial Public Class maincad
                 End If
             Next
         End If
+        myPen.Dispose()
     End Sub
 End Class
