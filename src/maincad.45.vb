@@ -77,14 +77,14 @@ Partial Public Class maincad
                         ' A vertical wall gets a 150-wide rectangle centred on its x, 75 on each
                         ' side.
                         kabeACenter.X = Int(Val(CadData(k1, 1))) - 75
-                        kabeACenter.Y = Int(Val(CadData(k1, 2)))
+                        kabeACenter.Y = Int(Math.Min(Val(CadData(k1, 2)), Val(CadData(k1, 4))))
                         kabeACenter.Width = 150
                         kabeACenter.Height = Int(Math.Abs(Val(CadData(k1, 2)) - Val(CadData(k1, 4))))
 
                         g.DrawRectangle(KabePen, kabeACenter)
 
                     ElseIf Val(CadData(k1, 2)) = Val(CadData(k1, 4)) Then
-                        kabeACenter.X = Int(Val(CadData(k1, 1)))
+                        kabeACenter.X = Int(Math.Min(Val(CadData(k1, 1)), Val(CadData(k1, 3))))
                         kabeACenter.Y = Int(Val(CadData(k1, 2))) - 75
                         kabeACenter.Width = Int(Math.Abs(Val(CadData(k1, 1)) - Val(CadData(k1, 3))))
                         kabeACenter.Height = 150
@@ -181,14 +181,14 @@ Partial Public Class maincad
 
                     If Val(CadData(k1, 1)) = Val(CadData(k1, 3)) Then
                         kabeACenter.X = Int(Val(CadData(k1, 1))) - 65
-                        kabeACenter.Y = Int(Val(CadData(k1, 2)))
+                        kabeACenter.Y = Int(Math.Min(Val(CadData(k1, 2)), Val(CadData(k1, 4))))
                         kabeACenter.Width = 130
                         kabeACenter.Height = Int(Math.Abs(Val(CadData(k1, 2)) - Val(CadData(k1, 4))))
 
                         g.DrawRectangle(KabePen, kabeACenter)
 
                     ElseIf Val(CadData(k1, 2)) = Val(CadData(k1, 4)) Then
-                        kabeACenter.X = Int(Val(CadData(k1, 1)))
+                        kabeACenter.X = Int(Math.Min(Val(CadData(k1, 1)), Val(CadData(k1, 3))))
                         kabeACenter.Y = Int(Val(CadData(k1, 2))) - 65
                         kabeACenter.Width = Int(Math.Abs(Val(CadData(k1, 1)) - Val(CadData(k1, 3))))
                         kabeACenter.Height = 130
