@@ -24,14 +24,14 @@ Partial Public Class maincad
                         If Val(CadData(AtariLoop, 1)) = Val(CadData(AtariLoop, 3)) Then
 
                             myrect.X = Int(Val(CadData(AtariLoop, 1))) - 75
-                            myrect.Y = Int(Val(CadData(AtariLoop, 2)))
+                            myrect.Y = Int(Min(Val(CadData(AtariLoop, 2)), Val(CadData(AtariLoop, 4))))
                             myrect.Width = 150
                             myrect.Height = Int(Abs(Val(CadData(AtariLoop, 2)) - Val(CadData(AtariLoop, 4))))
                             g.DrawRectangle(Pen1, myrect)
 
                         ElseIf Val(CadData(AtariLoop, 2)) = Val(CadData(AtariLoop, 4)) Then
 
-                            myrect.X = Int(Val(CadData(AtariLoop, 1)))
+                            myrect.X = Int(Min(Val(CadData(AtariLoop, 1)), Val(CadData(AtariLoop, 3))))
                             myrect.Y = Int(Val(CadData(AtariLoop, 2))) - 75
                             myrect.Width = Int(Abs(Val(CadData(AtariLoop, 1)) - Val(CadData(AtariLoop, 3))))
                             myrect.Height = 150
@@ -99,6 +99,9 @@ Partial Public Class maincad
                 End If
             Next
         End If
+
+        Pen1.Dispose()
+        fbrAtari.Dispose()
 
     End Sub
 
@@ -215,6 +218,10 @@ Partial Public Class maincad
         Else
 
         End If
+
+        font1.Dispose()
+        format.Dispose()
+        fbrAtari.Dispose()
 
     End Sub
 End Class
