@@ -26,6 +26,9 @@ Partial Public Class maincad
             Kai = Kaisu - 1
         ElseIf RadioButton当階.Checked = True Then
             ' When the current floor is selected, no background layer is drawn.
+            Pn.Dispose()
+            Pn2.Dispose()
+            bhs.Dispose()
             Exit Sub
         ElseIf RadioButton上階.Checked = True Then
             Kai = Kaisu + 1
@@ -73,16 +76,16 @@ Partial Public Class maincad
                     Pn.Width = 20
                     '縦
                     If Val(CadData(i, 1)) = Val(CadData(i, 3)) Then
-                        ' The rectangle starts at the first point and is 150 wide, centred on the
+                        ' The rectangle starts at the smaller end point and is 150 wide, centred on the
                         ' wall line.
                         R.X = Int(Val(CadData(i, 1))) - 75
-                        R.Y = Int(Val(CadData(i, 2)))
+                        R.Y = Int(Math.Min(Val(CadData(i, 2)), Val(CadData(i, 4))))
                         R.Width = 150
                         R.Height = Int(Math.Abs(Val(CadData(i, 2)) - Val(CadData(i, 4))))
                         g.DrawRectangle(Pn, R)
                         '横
                     ElseIf Val(CadData(i, 2)) = Val(CadData(i, 4)) Then
-                        R.X = Int(Val(CadData(i, 1)))
+                        R.X = Int(Math.Min(Val(CadData(i, 1)), Val(CadData(i, 3))))
                         R.Y = Int(Val(CadData(i, 2))) - 75
                         R.Width = Int(Math.Abs(Val(CadData(i, 1)) - Val(CadData(i, 3))))
                         R.Height = 150
@@ -127,13 +130,13 @@ Partial Public Class maincad
                         '縦
                         If Val(CadData(i, 1)) = Val(CadData(i, 3)) Then
                             R.X = Int(Val(CadData(i, 1))) - 75
-                            R.Y = Int(Val(CadData(i, 2)))
+                            R.Y = Int(Math.Min(Val(CadData(i, 2)), Val(CadData(i, 4))))
                             R.Width = 150
                             R.Height = Int(Math.Abs(Val(CadData(i, 2)) - Val(CadData(i, 4))))
                             g.DrawRectangle(Pn, R)
                             '横
                         ElseIf Val(CadData(i, 2)) = Val(CadData(i, 4)) Then
-                            R.X = Int(Val(CadData(i, 1)))
+                            R.X = Int(Math.Min(Val(CadData(i, 1)), Val(CadData(i, 3))))
                             R.Y = Int(Val(CadData(i, 2))) - 75
                             R.Width = Int(Math.Abs(Val(CadData(i, 1)) - Val(CadData(i, 3))))
                             R.Height = 150
@@ -181,13 +184,13 @@ Partial Public Class maincad
                             '縦
                             If Val(CadData(i, 1)) = Val(CadData(i, 3)) Then
                                 R.X = Int(Val(CadData(i, 1))) - 65
-                                R.Y = Int(Val(CadData(i, 2)))
+                                R.Y = Int(Math.Min(Val(CadData(i, 2)), Val(CadData(i, 4))))
                                 R.Width = 130
                                 R.Height = Int(Math.Abs(Val(CadData(i, 2)) - Val(CadData(i, 4))))
                                 g.DrawRectangle(Pn, R)
                                 '横
                             ElseIf Val(CadData(i, 2)) = Val(CadData(i, 4)) Then
-                                R.X = Int(Val(CadData(i, 1)))
+                                R.X = Int(Math.Min(Val(CadData(i, 1)), Val(CadData(i, 3))))
                                 R.Y = Int(Val(CadData(i, 2))) - 65
                                 R.Width = Int(Math.Abs(Val(CadData(i, 1)) - Val(CadData(i, 3))))
                                 R.Height = 130
@@ -232,7 +235,7 @@ Partial Public Class maincad
                         Next
                         ' This draws a circle of diameter 500 centred on the point.
                         g.DrawEllipse(Pn, BUNPU(1) - 250, BUNPU(2) - 250, 500, 500)
-                    ElseIf Val(CadData(i, 8)) = Kaisu And Val(CadData(i, 0)) = 9 Then
+                    ElseIf Val(CadData(i, 8)) = Kai And Val(CadData(i, 0)) = 9 Then
                         Pn.Width = 1
                         For X = 1 To 2
                             BUNPU(X) = Int(Val(CadData(i, X)))
@@ -242,6 +245,9 @@ Partial Public Class maincad
                 End If
             Next
         End If
+        Pn.Dispose()
+        Pn2.Dispose()
+        bhs.Dispose()
     End Sub
 
 End Class
