@@ -26,6 +26,7 @@ Partial Public Class maincad
         ' behind.
         KabeZikuBrush = New Pen(ColorTranslator.FromOle(RGB(100, 100, 100)))
         KabeDanmenBrush = New SolidBrush(ColorTranslator.FromOle(RGB(100, 100, 100)))
+        Try
         ' Only storeys 1, 2 and 3 are checked here. Any other value of Kaisu skips the check and
         ' falls into the first-storey branch below.
         If Kaisu = 1 Then
@@ -483,6 +484,10 @@ Jump120424_3: '###########120424
                 End If
             Next
         End If
+        Finally
+            KabeZikuBrush.Dispose()
+            KabeDanmenBrush.Dispose()
+        End Try
     End Sub
 
 
