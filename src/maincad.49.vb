@@ -38,17 +38,19 @@ Partial Public Class maincad
                     ' Attribute 5 gets a pink fill under a magenta frame; any other value gets
                     ' only a purple frame.
                     If Val(CadData(i, 7)) = 5 Then
-                        myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 204, 255)))
+                        myBrush.Color = ColorTranslator.FromOle(RGB(255, 204, 255))
                         g.FillRectangle(myBrush, ChuShinRect)
-                        myPen = New Pen(ColorTranslator.FromOle(RGB(255, 0, 255)))
+                        myPen.Color = ColorTranslator.FromOle(RGB(255, 0, 255))
                         g.DrawRectangle(myPen, ChuShinRect)
                     Else
-                        myPen = New Pen(ColorTranslator.FromOle(RGB(204, 0, 255)))
+                        myPen.Color = ColorTranslator.FromOle(RGB(204, 0, 255))
                         g.DrawRectangle(myPen, ChuShinRect)
                     End If
                 End If
             Next
         End If
+        myBrush.Dispose()
+        myPen.Dispose()
     End Sub
 
     ''' <summary>
@@ -65,9 +67,9 @@ Partial Public Class maincad
             For i = 1 To LineCount
                 If Val(CadData(i, 8)) = Kaisu And Val(CadData(i, 0)) = 12 Then
                     If Val(CadData(i, 7)) = 25 Then
-                        myPen = New Pen(ColorTranslator.FromOle(RGB(255, 153, 0)))
+                        myPen.Color = ColorTranslator.FromOle(RGB(255, 153, 0))
                     Else
-                        myPen = New Pen(ColorTranslator.FromOle(RGB(255, 0, 255)))
+                        myPen.Color = ColorTranslator.FromOle(RGB(255, 0, 255))
                     End If
 
 
@@ -96,6 +98,7 @@ Partial Public Class maincad
                 End If
             Next
         End If
+        myPen.Dispose()
     End Sub
 
     ''' <summary>
