@@ -402,11 +402,11 @@ nexti:  Next i
                 GoTo KaineCheck
             End If
         End If
-        ' Only types 2 and 10 are looked for here, so type 21 rows alone do not keep Kaku4Count
+        ' Types 2, 10 and 21 are looked for here, so any quadrilateral row keeps Kaku4Count
         ' above zero.
         k = 0
         For i = 1 To LineCount
-            R1 = CadData(i, 0) = 2 Or CadData(i, 0) = 10
+            R1 = CadData(i, 0) = 2 Or CadData(i, 0) = 10 Or CadData(i, 0) = 21
             If R1 = True Then
                 k = 1
                 Exit For
