@@ -51,8 +51,10 @@ Partial Public Class maincad
         ' Selection states 1/3/4 use black markers and 0 uses grey. Other values keep the light
         ' cyan brush, and no label is drawn.
         If WorkSentakuSyile = 1 Or WorkSentakuSyile = 3 Or WorkSentakuSyile = 4 Then
+            hanniBrush.Dispose()
             hanniBrush = New SolidBrush(Color.Black)
         ElseIf WorkSentakuSyile = 0 Then
+            hanniBrush.Dispose()
             hanniBrush = New SolidBrush(ColorTranslator.FromOle(RGB(100, 100, 100)))
         End If
 
@@ -75,6 +77,7 @@ Partial Public Class maincad
 
 
             ' Walls coded 58/59, or any KabeSiyoHyoji other than 0, are drawn grey.
+            hanniBrush.Dispose()
             If CadData(KabeNumber, 27) <> 58 And CadData(KabeNumber, 27) <> 59 Then
 
                 If KabeSiyoHyoji = 0 Then
@@ -233,6 +236,8 @@ Partial Public Class maincad
             g.ScaleTransform(1, -1)
 
         End If
+        hanniBrush.Dispose()
+        fontTyusin.Dispose()
     End Sub
 
 
@@ -262,10 +267,12 @@ Partial Public Class maincad
             For i = 1 To 4
                 X(i) = Int(Val(ItijiData(KabeNumber, i)))
             Next
+            hanniBrush.Dispose()
             hanniBrush = New SolidBrush(Color.Black)
             g.FillRectangle(hanniBrush, X(1) - 80, X(2) - 80, 160, 160)
             g.FillRectangle(hanniBrush, X(3) - 80, X(4) - 80, 160, 160)
         End If
+        hanniBrush.Dispose()
 
     End Sub
 
@@ -365,6 +372,9 @@ Partial Public Class maincad
             End If
             gM.ScaleTransform(1, -1)
         End If
+        hanniBrush.Dispose()
+        hanniPen.Dispose()
+        fontTyusin.Dispose()
 
     End Sub
 
