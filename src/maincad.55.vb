@@ -58,6 +58,7 @@ Partial Public Class maincad
         pen = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
         semihorizontalbrush = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(245, 255, 255)))
 
+        Try
         ReDim Kx(3)
         ReDim Ky(3)
 
@@ -95,7 +96,9 @@ Partial Public Class maincad
         '### 新規入力時 ###
         If (WorkStyle = 4 Or WorkStyle = 5 Or WorkStyle = 6 Or WorkStyle = 110) Then
 
+            pen.Dispose()
             pen = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
+            semihorizontalbrush.Dispose()
             semihorizontalbrush = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 204, 255)))
 
             g.FillPolygon(semihorizontalbrush, Point1, Drawing2D.FillMode.Winding)
@@ -111,6 +114,7 @@ Partial Public Class maincad
             ' call below undoes it.
             g.ScaleTransform(1, -1)
 
+            semihorizontalbrush.Dispose()
             semihorizontalbrush = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
 
             ' Centroid of the three vertices, e.g. (0,0), (300,0), (0,600) gives (100,200). Int
@@ -129,6 +133,7 @@ Partial Public Class maincad
             '### それ以外は常に「実寸」 ###
         Else
             If 床入力時塗床表示ToolStripMenuItem.Checked = True Then
+                If WorkSentakuSyile = 0 Then semihorizontalbrush.Dispose()
                 ''マウス選択したものを透かしで表示    
                 If WorkSentakuSyile = 0 Then
                     If YukaZokuSei = 1 Then
@@ -143,6 +148,7 @@ Partial Public Class maincad
                 g.FillPolygon(semihorizontalbrush, Point1, Drawing2D.FillMode.Winding)
             End If
 
+            pen.Dispose()
             pen = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
             g.DrawPolygon(pen, Point1)
             If 部屋名表示ToolStripMenuItem.Checked = False Then Exit Sub
@@ -151,6 +157,7 @@ Partial Public Class maincad
 
             g.ScaleTransform(1, -1)
 
+            semihorizontalbrush.Dispose()
             semihorizontalbrush = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
 
             Kx(0) = Int((Val(aaaX(0)) + Val(aaaX(1)) + Val(aaaX(2))) / 3)
@@ -165,6 +172,12 @@ Partial Public Class maincad
             g.ScaleTransform(1, -1)
 
         End If
+        Finally
+            pen.Dispose()
+            semihorizontalbrush.Dispose()
+            mFont.Dispose()
+            sFormat.Dispose()
+        End Try
 
 
 
@@ -209,6 +222,7 @@ Partial Public Class maincad
         semihorizontalbrush = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(245, 255, 255)))
 
 
+        Try
         ReDim Kx(4)
         ReDim Ky(4)
 
@@ -251,7 +265,9 @@ Partial Public Class maincad
         '### 新規入力時 ###
         If (WorkStyle = 4 Or WorkStyle = 5 Or WorkStyle = 6) Then
 
+            pen.Dispose()
             pen = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
+            semihorizontalbrush.Dispose()
             semihorizontalbrush = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 204, 255)))
 
             g.FillPolygon(semihorizontalbrush, Point1, Drawing2D.FillMode.Winding)
@@ -263,6 +279,7 @@ Partial Public Class maincad
 
             g.ScaleTransform(1, -1)
 
+            semihorizontalbrush.Dispose()
             semihorizontalbrush = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
 
             Dim mojisize1 As Drawing.SizeF
@@ -282,6 +299,7 @@ Partial Public Class maincad
             '### それ以外は常に「実寸」 ###
         Else
             If 床入力時塗床表示ToolStripMenuItem.Checked = True Then
+                If WorkSentakuSyile = 0 Then semihorizontalbrush.Dispose()
                 ''マウス選択したものを透かしで表示    
                 If WorkSentakuSyile = 0 Then
                     If YukaZokuSei = 1 Then
@@ -296,6 +314,7 @@ Partial Public Class maincad
                 g.FillPolygon(semihorizontalbrush, Point1, Drawing2D.FillMode.Winding)
             End If
 
+            pen.Dispose()
             pen = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
             g.DrawPolygon(pen, Point1)
 
@@ -305,6 +324,7 @@ Partial Public Class maincad
 
             g.ScaleTransform(1, -1)
 
+            semihorizontalbrush.Dispose()
             semihorizontalbrush = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
 
             Dim mojisize1 As Drawing.SizeF
@@ -318,6 +338,12 @@ Partial Public Class maincad
             KaitenChk = False
 
         End If
+        Finally
+            pen.Dispose()
+            semihorizontalbrush.Dispose()
+            mFont.Dispose()
+            sFormat.Dispose()
+        End Try
 
     End Sub
 
@@ -340,7 +366,7 @@ Partial Public Class maincad
 
 
         ' With LineCount 0 the loop would not run anyway. This exit only skips the pen setup work.
-        If LineCount = 0 Then Exit Sub
+        If LineCount = 0 Then gpaen.Dispose() : Exit Sub
         For i = 1 To LineCount
             If Kaisu = 2 Or Kaisu = 3 Then
                 If Val(CadData(i, 8)) = Kaisu - 1 Then
@@ -382,6 +408,7 @@ Partial Public Class maincad
                 End If
             End If
         Next
+        gpaen.Dispose()
 
     End Sub
 
