@@ -95,11 +95,13 @@ Partial Public Class maincad
                             If 床入力時塗床表示ToolStripMenuItem.Checked = False Then
                             Else
 
+                                mysb.Dispose()
                                 mysb = New SolidBrush(ColorTranslator.FromOle(RGB(245, 255, 255)))   '塗問題
                                 g.FillPolygon(mysb, myPoint2, Drawing2D.FillMode.Winding)
 
                             End If
 
+                            myPen1.Dispose()
                             myPen1 = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))   '問題
                             g.DrawPolygon(myPen1, myPoint2)
 
@@ -107,6 +109,7 @@ Partial Public Class maincad
                             ' match. The second ScaleTransform undoes this flip, so the two must
                             ' stay paired.
                             g.ScaleTransform(1, -1)    '変換イメージが逆のため
+                            mysb.Dispose()
                             mysb = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
                             ' Midpoint of diagonal corners 0 and 2. For example, (0,0) and
                             ' (1000,800) give (500,400).
@@ -131,6 +134,11 @@ Partial Public Class maincad
 
             Next
         End If
+
+        fnt.Dispose()
+        sf.Dispose()
+        myPen1.Dispose()
+        mysb.Dispose()
 
     End Sub
 
@@ -184,7 +192,9 @@ Partial Public Class maincad
 
         ' In work styles 4 to 6 the area is always filled in magenta, whatever the menu setting.
         If WorkStyle = 4 Or WorkStyle = 5 Or WorkStyle = 6 Then
+            myPen1.Dispose()
             myPen1 = New Pen(ColorTranslator.FromOle(RGB(255, 0, 255)))
+            mysb.Dispose()
             mysb = New SolidBrush(ColorTranslator.FromOle(RGB(255, 204, 255)))
             g.FillPolygon(mysb, myPoint2, Drawing2D.FillMode.Winding)
             g.DrawPolygon(myPen1, myPoint2)
@@ -194,6 +204,7 @@ Partial Public Class maincad
 
                 ' When WorkSentakuSyile is not 0, the starting light cyan brush is used.
                 If WorkSentakuSyile = 0 Then        '２０１７・１１・１５
+                    mysb.Dispose()
                     If YukaZokuSei = 1 Then
                         mysb = New SolidBrush(ColorTranslator.FromOle(RGB(215, 215, 255)))  '軒・居室
                     ElseIf YukaZokuSei = 2 Then
@@ -206,6 +217,7 @@ Partial Public Class maincad
                 g.FillPolygon(mysb, myPoint2, Drawing2D.FillMode.Winding)
 
             End If
+            myPen1.Dispose()
             myPen1 = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
             g.DrawPolygon(myPen1, myPoint2)
         End If
@@ -218,8 +230,9 @@ Partial Public Class maincad
 
             ' Situmei is overwritten with "Bal" below, so a label is drawn again only after
             ' Situmei is set back to 1.
-            If Situmei = 1 Then
+            If Val(Situmei) = 1 Then
                 g.ScaleTransform(1, -1)    '変換イメージが逆のため
+                mysb.Dispose()
                 mysb = New SolidBrush(ColorTranslator.FromOle(RGB(51, 0, 204)))
                 Xarry(0) = Int((Val(aaaX(0)) + Val(aaaX(2))) / 2)  '４点からの中心値
                 Yarry(0) = Int((Val(aaaY(0)) + Val(aaaY(2))) / 2)  '４点からの中心値
@@ -234,6 +247,11 @@ Partial Public Class maincad
 
             End If
         End If
+
+        fnt.Dispose()
+        sf.Dispose()
+        myPen1.Dispose()
+        mysb.Dispose()
 
     End Sub
 
@@ -312,6 +330,7 @@ Partial Public Class maincad
 
                             If 床入力時塗床表示ToolStripMenuItem.Checked = False Then
                             Else
+                                mysb.Dispose()
                                 If Val(CadData(i1, 5)) = 1 Then
                                     mysb = New SolidBrush(ColorTranslator.FromOle(RGB(255, 255, 235)))  '塗問題
                                 Else
@@ -332,6 +351,7 @@ Partial Public Class maincad
                             End If
 
                             g.ScaleTransform(1, -1)    '変換イメージが逆のため
+                            mysb.Dispose()
                             mysb = New SolidBrush(ColorTranslator.FromOle(RGB(51, 0, 204)))
                             Xarry(0) = Int((Val(aaaX(0)) + Val(aaaX(2))) / 2)  '４点からの中心値
                             Yarry(0) = Int((Val(aaaY(0)) + Val(aaaY(2))) / 2)  '４点からの中心値
@@ -353,6 +373,11 @@ Partial Public Class maincad
 
             Next
         End If
+
+        fnt.Dispose()
+        sf.Dispose()
+        myPen1.Dispose()
+        mysb.Dispose()
 
     End Sub
     ''' <summary>
