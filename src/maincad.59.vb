@@ -120,15 +120,15 @@ Partial Public Class maincad
                                     VWxx3 = Fix(((WX + WWxx2) * 10)) / 10
 
                                 Else
-                                    VWxx3 = Fix(((WX + WWxx2) * 10)) / 10
-                                    VWxx1 = Fix(((WX + WWxx1) * 10)) / 10
+                                    VWxx3 = Fix(((WX + WWxx1) * 10)) / 10
+                                    VWxx1 = Fix(((WX + WWxx2) * 10)) / 10
                                 End If
                                 If (WY + WWyy1) < (WY + WWyy2) Then
                                     VWyy1 = Fix(((WY + WWyy1) * 10)) / 10
                                     VWyy3 = Fix(((WY + WWyy2) * 10)) / 10
                                 Else
-                                    VWyy3 = Fix(((WY + WWyy2) * 10)) / 10
-                                    VWyy1 = Fix(((WY + WWyy1) * 10)) / 10
+                                    VWyy3 = Fix(((WY + WWyy1) * 10)) / 10
+                                    VWyy1 = Fix(((WY + WWyy2) * 10)) / 10
                                 End If
                             End If
                             ' Recomputes the centre after either input path, so the rectangle
