@@ -221,16 +221,16 @@ Partial Public Class maincad
                                 aaaX(4) = Fix((Cj3 * Ck5 - Ck3 * Cj5) / Cj * 10) / 10
                                 aaaY(4) = Fix((Ck1 * Cj5 - Cj1 * Ck5) / Cj * 10) / 10
 
-                                ' For a vertical edge only the y range can be tested. An ascending
-                                ' edge includes its ends, but a descending one excludes them.
+                                ' For a vertical edge only the y range can be tested. Each edge
+                                ' includes its start and excludes its end, so a vertex is met once.
                                 If (aaaX(Sck4) = aaaX(Sck4 + 1)) Then
                                     If aaaY(Sck4) <= aaaY(Sck4 + 1) And _
                                         aaaY(Sck4) <= aaaY(4) And _
-                                            aaaY(4) <= aaaY(Sck4 + 1) Then
+                                            aaaY(4) < aaaY(Sck4 + 1) Then
                                         GoTo Jadge1
                                     End If
                                     If aaaY(Sck4) > aaaY(Sck4 + 1) And _
-                                        aaaY(Sck4) > aaaY(4) And _
+                                        aaaY(Sck4) >= aaaY(4) And _
                                         aaaY(4) > aaaY(Sck4 + 1) Then
                                         GoTo Jadge1
                                     End If
@@ -240,25 +240,25 @@ Partial Public Class maincad
                                         aaaX(4) <= aaaX(Sck4 + 1) Then
                                         If aaaY(Sck4) <= aaaY(Sck4 + 1) And _
                                             aaaY(Sck4) <= aaaY(4) And _
-                                            aaaY(4) <= aaaY(Sck4 + 1) Then
+                                            aaaY(4) < aaaY(Sck4 + 1) Then
                                             GoTo Jadge1
                                         End If
                                         If aaaY(Sck4) > aaaY(Sck4 + 1) And _
-                                            aaaY(Sck4) > aaaY(4) And _
+                                            aaaY(Sck4) >= aaaY(4) And _
                                             aaaY(4) > aaaY(Sck4 + 1) Then
                                             GoTo Jadge1
                                         End If
 
                                     ElseIf aaaX(Sck4) > aaaX(Sck4 + 1) And _
-                                        aaaX(Sck4) > aaaX(4) And _
-                                        aaaX(4) > aaaX(Sck4 + 1) Then
+                                        aaaX(Sck4) >= aaaX(4) And _
+                                        aaaX(4) >= aaaX(Sck4 + 1) Then
                                         If aaaY(Sck4) <= aaaY(Sck4 + 1) And _
                                             aaaY(Sck4) <= aaaY(4) And _
-                                            aaaY(4) <= aaaY(Sck4 + 1) Then
+                                            aaaY(4) < aaaY(Sck4 + 1) Then
                                             GoTo Jadge1
                                         End If
                                         If aaaY(Sck4) > aaaY(Sck4 + 1) And _
-                                        aaaY(Sck4) > aaaY(4) And _
+                                        aaaY(Sck4) >= aaaY(4) And _
                                         aaaY(4) > aaaY(Sck4 + 1) Then
                                             GoTo Jadge1
                                         End If
