@@ -90,7 +90,7 @@ Partial Public Class maincad
 
         '長方形２個以上ある場合処理
 
-        If Kaku4Count > 2 Then
+        If Kaku4Count >= 2 Then
             For ClamIndex1 = 1 To Kaku5
 
                 Kaku1 = 0
@@ -490,7 +490,8 @@ Exit_YukaJuhukuCHK6:
                         ListBox4.Items.Add(CadData(ClamIndex1, 1) * 10 + 500000)
                     End If
 
-                ElseIf WY = CadData(ClamIndex1, 4) Then
+                End If
+                If WY = CadData(ClamIndex1, 4) Then
 
                     Clam0 = 0
 
