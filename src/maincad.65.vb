@@ -145,34 +145,44 @@ Partial Public Class maincad
                             End If
                         Else
                             ' Here x1 is not less than x3 for at least one of the two walls. The
+                            ' ends of each wall are taken so that x1 is not less than x3. The
                             ' slope value is unchanged, but the spans run from x3 up to x1 and are
                             ' measured from the existing wall's (x3, y4) end.
+                            Dim Nx1, Ny1, Nx3, Ny3, Ex1, Ey1, Ex3, Ey3
+                            Nx1 = CadData(LineCount, 1) : Ny1 = CadData(LineCount, 2) : Nx3 = CadData(LineCount, 3) : Ny3 = CadData(LineCount, 4)
+                            If Nx1 < Nx3 Then
+                                Nx1 = CadData(LineCount, 3) : Ny1 = CadData(LineCount, 4) : Nx3 = CadData(LineCount, 1) : Ny3 = CadData(LineCount, 2)
+                            End If
+                            Ex1 = CadData(ii, 1) : Ey1 = CadData(ii, 2) : Ex3 = CadData(ii, 3) : Ey3 = CadData(ii, 4)
+                            If Ex1 < Ex3 Then
+                                Ex1 = CadData(ii, 3) : Ey1 = CadData(ii, 4) : Ex3 = CadData(ii, 1) : Ey3 = CadData(ii, 2)
+                            End If
                             Ka = (CadData(LineCount, 2) - CadData(LineCount, 4)) / (CadData(LineCount, 1) - CadData(LineCount, 3))
                             Kb = (CadData(ii, 2) - CadData(ii, 4)) / (CadData(ii, 1) - CadData(ii, 3))
 
                             If Ka >= Kb - 0.1 And Ka <= Kb + 0.1 Or Ka <= Kb - 0.1 And Ka >= Kb + 0.1 Then
-                                If CadData(LineCount, 3) >= CadData(ii, 3) + TenMin And CadData(LineCount, 3) <= CadData(ii, 1) - TenMin And CadData(LineCount, 1) >= CadData(ii, 3) + TenMin And CadData(LineCount, 1) <= CadData(ii, 1) - TenMin Then
-                                    If CadData(LineCount, 4) >= ((CadData(LineCount, 3) - CadData(ii, 3)) * Kb + CadData(ii, 4)) - TenMin And CadData(LineCount, 4) <= ((CadData(LineCount, 3) - CadData(ii, 3)) * Kb + CadData(ii, 4)) + TenMin _
-                                        And CadData(LineCount, 2) >= ((CadData(LineCount, 1) - CadData(ii, 3)) * Kb + CadData(ii, 4)) - TenMin And CadData(LineCount, 2) <= ((CadData(LineCount, 1) - CadData(ii, 3)) * Kb + CadData(ii, 4)) + TenMin Then
+                                If Nx3 >= Ex3 + TenMin And Nx3 <= Ex1 - TenMin And Nx1 >= Ex3 + TenMin And Nx1 <= Ex1 - TenMin Then
+                                    If Ny3 >= ((Nx3 - Ex3) * Kb + Ey3) - TenMin And Ny3 <= ((Nx3 - Ex3) * Kb + Ey3) + TenMin _
+                                        And Ny1 >= ((Nx1 - Ex3) * Kb + Ey3) - TenMin And Ny1 <= ((Nx1 - Ex3) * Kb + Ey3) + TenMin Then
                                         GoTo BBB
                                     End If
                                 End If
 
-                                If CadData(ii, 3) >= CadData(LineCount, 3) + TenMin And CadData(ii, 3) <= CadData(LineCount, 1) - TenMin And CadData(ii, 1) >= CadData(LineCount, 3) + TenMin And CadData(ii, 1) <= CadData(LineCount, 1) - TenMin Then
-                                    If CadData(ii, 4) >= ((CadData(ii, 3) - CadData(LineCount, 3)) * Kb + CadData(LineCount, 4)) - TenMin And CadData(ii, 4) <= ((CadData(ii, 3) - CadData(LineCount, 3)) * Kb + CadData(LineCount, 4)) + TenMin _
-                                        And CadData(ii, 2) >= ((CadData(ii, 1) - CadData(LineCount, 3)) * Kb + CadData(LineCount, 4)) - TenMin And CadData(ii, 2) <= ((CadData(ii, 1) - CadData(LineCount, 3)) * Kb + CadData(LineCount, 4)) + TenMin Then
+                                If Ex3 >= Nx3 + TenMin And Ex3 <= Nx1 - TenMin And Ex1 >= Nx3 + TenMin And Ex1 <= Nx1 - TenMin Then
+                                    If Ey3 >= ((Ex3 - Nx3) * Kb + Ny3) - TenMin And Ey3 <= ((Ex3 - Nx3) * Kb + Ny3) + TenMin _
+                                        And Ey1 >= ((Ex1 - Nx3) * Kb + Ny3) - TenMin And Ey1 <= ((Ex1 - Nx3) * Kb + Ny3) + TenMin Then
                                         GoTo BBB
                                     End If
                                 End If
 
-                                If CadData(LineCount, 3) >= CadData(ii, 3) + TenMin And CadData(LineCount, 3) <= CadData(ii, 1) - TenMin Then
-                                    If CadData(LineCount, 4) >= ((CadData(LineCount, 3) - CadData(ii, 3)) * Kb + CadData(ii, 4)) - TenMin And CadData(LineCount, 4) <= ((CadData(LineCount, 3) - CadData(ii, 3)) * Kb + CadData(ii, 4)) + TenMin Then
+                                If Nx3 >= Ex3 + TenMin And Nx3 <= Ex1 - TenMin Then
+                                    If Ny3 >= ((Nx3 - Ex3) * Kb + Ey3) - TenMin And Ny3 <= ((Nx3 - Ex3) * Kb + Ey3) + TenMin Then
                                         GoTo ABC
                                     End If
                                 End If
 
-                                If CadData(LineCount, 1) >= CadData(ii, 3) + TenMin And CadData(LineCount, 1) <= CadData(ii, 1) - TenMin Then
-                                    If CadData(LineCount, 2) >= ((CadData(LineCount, 1) - CadData(ii, 3)) * Kb + CadData(ii, 4)) - TenMin And CadData(LineCount, 2) <= ((CadData(LineCount, 1) - CadData(ii, 3)) * Kb + CadData(ii, 4)) + TenMin Then
+                                If Nx1 >= Ex3 + TenMin And Nx1 <= Ex1 - TenMin Then
+                                    If Ny1 >= ((Nx1 - Ex3) * Kb + Ey3) - TenMin And Ny1 <= ((Nx1 - Ex3) * Kb + Ey3) + TenMin Then
                                         GoTo ABC
                                     End If
                                 End If
