@@ -11,6 +11,7 @@ Partial Public Class maincad
         Dim sk As Integer
         Dim flg As Boolean
         Dim Slopea, Slopeb
+        Dim swp As Boolean
         ' Tolerance in drawing units for every coordinate comparison below.
         sk = 1
         ' The counts are reset before the early exit, so they read zero when there are fewer than
@@ -83,6 +84,10 @@ Partial Public Class maincad
                                     If CadData(i, 12) = 4 Then
                                         Slopea = 0
                                         Slopeb = 0
+                                        ' Row i is turned to run the same way as row j for the tests
+                                        ' below, and turned back afterwards when it is kept.
+                                        swp = (CadData(i, 1) < CadData(i, 3)) <> (CadData(j, 1) < CadData(j, 3))
+                                        If swp Then SwapKabeEnds(i)
                                         ' When both segments run with column 1 below column 3, the
                                         ' orientation 3 test applies unchanged.
                                         flg = CadData(i, 1) < CadData(i, 3) And CadData(j, 1) < CadData(j, 3)
@@ -126,6 +131,7 @@ Partial Public Class maincad
                                                 End If
                                             End If
                                         End If
+                                        If swp Then SwapKabeEnds(i)
                                     End If
                                 End If
                             End If
@@ -148,5 +154,15 @@ Line10:
             Next j
 Line20:
         Next i
+    End Sub
+
+    Private Sub SwapKabeEnds(ByVal r As Integer)
+        Dim t
+        t = CadData(r, 1)
+        CadData(r, 1) = CadData(r, 3)
+        CadData(r, 3) = t
+        t = CadData(r, 2)
+        CadData(r, 2) = CadData(r, 4)
+        CadData(r, 4) = t
     End Sub
 End Class
