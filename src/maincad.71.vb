@@ -227,7 +227,7 @@ Partial Public Class maincad
                 ' 5 * 16 gives a pen width of 80.
                 myPen.Width = 5 * 16
 
-                If drawFlag = False Then Exit Sub
+                If drawFlag = False Then myPen.Dispose() : Exit Sub
                 ' With more than two points, the last point is dropped and the remaining polyline
                 ' is redrawn. With two or fewer, the whole height input is cancelled.
                 If TakakuCount > 2 Then
@@ -244,6 +244,7 @@ Partial Public Class maincad
                         wk(4) = Int(Val(TakakuY(i + 1)))
                         g.DrawLine(myPen, wk(1), wk(2), wk(3), wk(4))
                     Next
+                    myPen.Dispose()
                     PX1 = TakakuX(TakakuCount - 1)
                     PY1 = TakakuY(TakakuCount - 1)
 
@@ -267,6 +268,7 @@ Partial Public Class maincad
                     TakakuCount = 0
                     drawFlag = False
                     Sankaku = 0    '三角表示解除
+                    myPen.Dispose()
                 End If
 
             Else
