@@ -16,6 +16,7 @@ Partial Public Class maincad
         ' 3 holds the end X, the radius or the text height. Column 4 holds the end Y. Column 6
         ' holds a line type code or the text string.
         Dim inMsg As String
+        Dim prevMsg As String = ""
         Dim dd As Double
         Dim nn As Integer
         Dim iikale As Boolean
@@ -32,12 +33,12 @@ Partial Public Class maincad
         Dim hiddenrine As Boolean
         Dim hiddenmozi As Boolean
         Dim fontcode As String
-        Dim xmaxzz As Integer
-        Dim ymaxzz As Integer
-        Dim Xbs As Integer
-        Dim Ybs As Integer
-        Dim TeTen As Integer
-        Dim SeTen As Integer
+        Dim xmaxzz As Double
+        Dim ymaxzz As Double
+        Dim Xbs As Double
+        Dim Ybs As Double
+        Dim TeTen As Double
+        Dim SeTen As Double
 
         xmaxzz = 0
         ymaxzz = 0
@@ -97,7 +98,7 @@ Partial Public Class maincad
             '   データの１行を読込
             inMsg = LineInput(fileNO)
             '   読み込んだのは何？
-            If iikale = False And Circleflag = False And TEXTflag = False Then
+            If iikale = False And Circleflag = False And TEXTflag = False And Trim(prevMsg) = "0" Then
                 ' An entity name is looked for only while no entity is open. Until the closing
                 ' value of the current entity has been read, a LINE, CIRCLE or TEXT line is not
                 ' taken as a new entity. Names are compared in upper case, but group codes and
@@ -628,6 +629,7 @@ Partial Public Class maincad
                 End If
             End If
 
+            prevMsg = inMsg
         Loop
 
         ' The count below is set only after the loop ends normally. An error exit leaves the old

@@ -449,6 +449,23 @@ Public Class FileTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub Dxf_reader_takes_a_layer_named_text_for_no_entity_and_keeps_decimals()
+        Dim plan = NewPlan()
+        Dim dxf = Path.Combine(NewFolder(), "site.dxf")
+        File.WriteAllLines(dxf, {"  0", "SECTION", "  2", "TABLES", "  0", "LAYER", "  2", "TEXT", " 70", "0", "  0", "ENDSEC",
+            "  0", "SECTION", "  2", "ENTITIES",
+            "  0", "LINE", "  8", "0", " 10", "1000.7", " 20", "2000.7", " 30", "0.0", " 11", "5000.0", " 21", "2000.7", " 31", "0.0",
+            "  0", "ENDSEC", "  0", "EOF"})
+        Ui.Run(Sub()
+                   Dim f = OpenOnFloor1(plan)
+                   Ui.Answer(Pick(dxf))
+                   App.Click(f.原点左下ToolStripMenuItem)
+                   Assert.Equal(1, DxfData1count)
+                   Assert.Equal({1.0, 0.0, 0.0, 3999.3, 0.0}, Enumerable.Range(0, 5).Select(Function(j) Math.Round(CDbl(DxfData1(1, j)), 1)).ToArray())
+               End Sub)
+    End Sub
+
     ' ---- B8, B9, B10 ----
 
     <Fact>
