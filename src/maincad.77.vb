@@ -315,7 +315,7 @@ Partial Public Class maincad
         PrintLine(fileNO, " 73")
         PrintLine(fileNO, "     6")
         PrintLine(fileNO, " 40")
-        PrintLine(fileNO, "10.0")
+        PrintLine(fileNO, "9.5")
         PrintLine(fileNO, " 49")
         PrintLine(fileNO, "3.25")
         PrintLine(fileNO, " 49")
