@@ -247,7 +247,7 @@ Partial Public Class maincad
                     ElseIf Kosuu = 2 Then
                         wx(1) = CadData(LineNumber, X1)
                         wy(1) = CadData(LineNumber, y1)
-                    Else
+                    ElseIf Kosuu = 3 Then
                         If Kosuu = 3 Then
                             wx(2) = CadData(LineNumber, X1)
                             wy(2) = CadData(LineNumber, y1)
