@@ -148,6 +148,7 @@ hozon1:
                 優先権2()
                 If YusenkenChk = True Then
                 ElseIf Hostname = ZZ(0) Then
+                    旧ロック削除()
                     Module1.HAYAIMONOGATI = True
                     KanriPCname = YomikomiFileName
                 ElseIf Hostname <> ZZ(0) Then
