@@ -133,16 +133,24 @@ Partial Public Class maincad
                             ' compared.
                             If KatamukiA >= KatamukiB - 0.001 And KatamukiA <= KatamukiB + 0.001 Then
                                 If CadData(AA, 1) >= CadData(BB, 1) - SakuzuGosa _
-                                   And CadData(AA, 1) <= CadData(BB, 1) + SakuzuGosa Then
+                                   And CadData(AA, 1) <= CadData(BB, 1) + SakuzuGosa _
+                                   And CadData(AA, 2) >= CadData(BB, 2) - SakuzuGosa _
+                                   And CadData(AA, 2) <= CadData(BB, 2) + SakuzuGosa Then
                                     KaikouNumber = 3 : AA4 = CadData(AA, 8) : GoTo KabeString '開口が連続している
                                 ElseIf CadData(AA, 3) >= CadData(BB, 1) - SakuzuGosa _
-                                   And CadData(AA, 3) <= CadData(BB, 1) + SakuzuGosa Then
+                                   And CadData(AA, 3) <= CadData(BB, 1) + SakuzuGosa _
+                                   And CadData(AA, 4) >= CadData(BB, 2) - SakuzuGosa _
+                                   And CadData(AA, 4) <= CadData(BB, 2) + SakuzuGosa Then
                                     KaikouNumber = 3 : AA4 = CadData(AA, 8) : GoTo KabeString '開口が連続している
                                 ElseIf CadData(AA, 1) >= CadData(BB, 3) - SakuzuGosa _
-                                   And CadData(AA, 1) <= CadData(BB, 3) + SakuzuGosa Then
+                                   And CadData(AA, 1) <= CadData(BB, 3) + SakuzuGosa _
+                                   And CadData(AA, 2) >= CadData(BB, 4) - SakuzuGosa _
+                                   And CadData(AA, 2) <= CadData(BB, 4) + SakuzuGosa Then
                                     KaikouNumber = 3 : AA4 = CadData(AA, 8) : GoTo KabeString '開口が連続している
                                 ElseIf CadData(AA, 3) >= CadData(BB, 3) - SakuzuGosa _
-                                   And CadData(AA, 3) <= CadData(BB, 3) + SakuzuGosa Then
+                                   And CadData(AA, 3) <= CadData(BB, 3) + SakuzuGosa _
+                                   And CadData(AA, 4) >= CadData(BB, 4) - SakuzuGosa _
+                                   And CadData(AA, 4) <= CadData(BB, 4) + SakuzuGosa Then
                                     KaikouNumber = 3 : AA4 = CadData(AA, 8) : GoTo KabeString '開口が連続している
                                 End If
                             End If
