@@ -16,10 +16,10 @@ Partial Public Class maincad
         Select Case sender.tag
             Case 1
                 SindanNaiyoChk = 0
-                ' The reinforcement scan runs only when SaisyoChk is True. It is skipped while
-                ' SaisyoChk is False, which is the initial-load state noted in the foundation
-                ' handler.
-                If SaisyoChk = True Then
+                ' The reinforcement scan runs only when SaisyoChk is True and this button is the
+                ' checked one. It is skipped while SaisyoChk is False, which is the initial-load
+                ' state noted in the foundation handler.
+                If SaisyoChk = True AndAlso Radio現況診断.Checked Then
                     If LineCount > 0 Then
                         For i = 1 To LineCount
                             ' Each element type keeps its reinforcement flag (100) in a different

@@ -57,6 +57,26 @@ Public Class OverviewTests
     End Sub
 
     <Fact>
+    Public Sub Declining_the_reinforcement_prompt_asks_once_and_keeps_the_flags()
+        Dim reinforced = New Object() {4, 0, 1820, 1820, 1820, 0, 2, 0, 1, 0, 0, 0, 1, 0, 0, 0, 0, 0, 1, 0, 0, 0, 0, 0, 0, 0, 100}
+        Dim plan = FileTests.NewPlan(extra:={reinforced})
+        Ui.Run(Sub()
+                   Dim f = FileTests.StartFresh()
+                   FileTests.OpenByDialog(f, plan)
+                   App.Click(f.ToolStrip１階)
+                   f.RadioButton選択.Checked = True
+                   f.Radio補強計算.Checked = True
+                   Ui.Seen.Clear()
+                   Ui.Answer(DialogResult.No)
+                   f.Radio現況診断.Checked = True
+                   Ui.Pump()
+                   Assert.Equal(1, Ui.Seen.Where(Function(t) t.StartsWith("補強材")).Count())
+                   Assert.True(f.Radio補強計算.Checked)
+                   Assert.Contains(Enumerable.Range(1, LineCount), Function(i) CadData(i, 0) = 4 AndAlso CadData(i, 26) = 100)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Diagnostician_saved_is_read_back_after_a_restart()
         Ui.Run(Sub()
                    ' The settings file keeps text in the code page of the user's culture, Japanese here as on a Japanese PC.
