@@ -89,10 +89,12 @@ Partial Public Class maincad
         ' This leaves before reaching ErrorHandler, so a normal read does not close the window.
         Exit Sub
 ErrorHandler:
+        FileClose(fileNO)
         Me.Close()
     End Sub
     '--------------------------------------------------------------------------
     Private Sub TempCad保存()
+        Try
         ' Each running copy writes only its own numbered file, so copies never replace one
         ' another's snapshot.
         If KidoPCdaiTotalNo = 1 Then
@@ -102,7 +104,7 @@ ErrorHandler:
             If (Dir(TempPath & "TcCadDataUndo1.DAT")) <> "" Then
                 System.IO.File.Delete(TempPath & "TcCadDataUndo1.DAT")
             End If
-            ' There is no error handler here. A failed delete, open or write raises to the caller.
+            ' A failed delete, open or write closes the file number and raises to the caller.
             ' A failure after the delete leaves this copy with no snapshot file.
             fileNO = FreeFile()
             FileOpen(fileNO, TempPath & "TcCadDataUndo1.DAT", OpenMode.Binary, OpenAccess.Write)
@@ -183,6 +185,10 @@ ErrorHandler:
             FilePut(fileNO, CadData)
             FileClose(fileNO)
         End If
+        Catch
+            FileClose(fileNO)
+            Throw
+        End Try
     End Sub
     '------------------------------------------------------------------------------------------------
 End Class
