@@ -40,11 +40,12 @@ Partial Public Class maincad
         cwp_x = (ptStart.X / scaleFactor) + center_x
         cwp_y = (-ptStart.Y / scaleFactor) + center_y
 
-        ' For WorkStyle 35 the points are divided by the old scale here, then multiplied by
-        ' the new one inside cases 7, 8 and 9. This rescales them about the panel origin.
+        ' For WorkStyle 35 with drawFlag on, the standard-view and zoom buttons divide the points
+        ' by the old scale here, then multiply them by the new one inside cases 7, 8 and 9, or by
+        ' the old one again when a zoom step is refused. This rescales them about the panel origin.
         ' Points 0 and 1 are always handled, point 2 unless the count is 2, and point 3 unless
         ' the count is 2 or 3.
-        If WorkStyle = 35 Then
+        If WorkStyle = 35 AndAlso drawFlag AndAlso (sender.Tag = 7 OrElse sender.Tag = 8 OrElse sender.Tag = 9) Then
 
             ptSakuzu(0).X = ptSakuzu(0).X / scaleFactor
             ptSakuzu(0).Y = ptSakuzu(0).Y / scaleFactor
@@ -234,12 +235,14 @@ Partial Public Class maincad
                     scaleFactor = scaleFactor + 0.005F
                     If scaleFactor > 0.08 Then
                         scaleFactor = BackCadTemp
+                        If drawFlag AndAlso WorkStyle = 35 Then SakuzuScale(scaleFactor)
                         Exit Sub
                     End If
                 Else
                     scaleFactor = scaleFactor - 0.005F
                     If scaleFactor < 0.01 Then
                         scaleFactor = BackCadTemp
+                        If drawFlag AndAlso WorkStyle = 35 Then SakuzuScale(scaleFactor)
                         Exit Sub
                     End If
                 End If
@@ -362,12 +365,14 @@ Partial Public Class maincad
                     scaleFactor = scaleFactor - 0.005F
                     If scaleFactor < 0.01 Then
                         scaleFactor = BackCadTemp
+                        If drawFlag AndAlso WorkStyle = 35 Then SakuzuScale(scaleFactor)
                         Exit Sub
                     End If
                 Else
                     scaleFactor = scaleFactor + 0.005F
                     If scaleFactor > 0.08 Then
                         scaleFactor = BackCadTemp
+                        If drawFlag AndAlso WorkStyle = 35 Then SakuzuScale(scaleFactor)
                         Exit Sub
                     End If
                 End If
