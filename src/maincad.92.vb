@@ -161,6 +161,7 @@ Partial Public Class maincad
                                     MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
                                     If MessageBox.Show("選択したファイルを、強制的に読み込みますか？" & vbCr, "確認", _
                                         MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
+                                        旧ロック削除()
                                         HAYAIMONOGATI = True
                                         KanriPCname = YomikomiFileName
                                     Else
@@ -198,6 +199,7 @@ Partial Public Class maincad
                                 If Hostname <> RecCode(0) Then
                                     If MessageBox.Show("既に、" & RecCode(0) & "で、開いています。" & vbCr & vbCr & "読込専用で、開きますか？" & vbCr & "保存はできません。", "情報", _
                                                    MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
+                                        旧ロック削除()
                                         HAYAIMONOGATI = False
                                         KanriPCname = YomikomiFileName
                                     Else
@@ -235,6 +237,17 @@ Partial Public Class maincad
                             MessageBox.Show("読込可能なファイルではありません。", "注意", _
                                                 MessageBoxButtons.OK, _
                                                 MessageBoxIcon.Warning)
+                            ファイルToolStripMenuItem.Enabled = True
+                            読込履歴ToolStripMenuItem.Enabled = True
+                            編集ToolStripMenuItem.Enabled = True
+                            表示ToolStripMenuItem.Enabled = True
+                            環境設定ToolStripMenuItem.Enabled = True
+                            ヘルプToolStripMenuItem.Enabled = True
+                            GroupBox1.Enabled = True
+                            GroupBox2.Enabled = True
+                            ToolStrip1.Enabled = True
+                            main_bord.Enabled = True
+                            TabControl1.Enabled = True
                             Exit Sub
                         End If
 
@@ -548,12 +561,15 @@ iraira:                                                         'ファイルが
         Dim textBrush As New SolidBrush(e.ForeColor)
 
         ' 文字を描く。
-        e.Graphics.DrawString( _
-            CType(List室名一覧.Items(e.Index), String), _
-            e.Font, _
-            textBrush, _
-            New RectangleF(e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height) _
-        )
+        If e.Index > -1 Then
+            e.Graphics.DrawString( _
+                CType(List室名一覧.Items(e.Index), String), _
+                e.Font, _
+                textBrush, _
+                New RectangleF(e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height) _
+            )
+        End If
+        textBrush.Dispose()
 
         e.DrawFocusRectangle()
     End Sub
