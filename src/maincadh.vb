@@ -26,12 +26,12 @@ Partial Public Class maincad
 					' below, are centred on y.
 					If Val(CadData(i, 1)) = Val(CadData(i, 3)) Then
 						Rect.X = CInt(Int(Val(CadData(i, 1))) - 75)
-						Rect.Y = CInt(Int(Val(CadData(i, 2))))
+						Rect.Y = CInt(Int(Math.Min(Val(CadData(i, 2)), Val(CadData(i, 4)))))
 						Rect.Width = 150
 						Rect.Height = CInt(Int(Math.Abs(Val(CadData(i, 2)) - Val(CadData(i, 4)))))
 						g.DrawRectangle(ibPen, Rect)
 					ElseIf Val(CadData(i, 2)) = Val(CadData(i, 4)) Then
-						Rect.X = CInt(Int(Val(CadData(i, 1))))
+						Rect.X = CInt(Int(Math.Min(Val(CadData(i, 1)), Val(CadData(i, 3)))))
 						Rect.Y = CInt(Int(Val(CadData(i, 2))) - 75)
 						Rect.Width = CInt(Int(Math.Abs(Val(CadData(i, 1)) - Val(CadData(i, 3)))))
 						Rect.Height = 150
@@ -63,12 +63,12 @@ Partial Public Class maincad
 						ibPen.Width = 40
 						If Val(CadData(i, 1)) = Val(CadData(i, 3)) Then
 							Rect.X = CInt(Int(Val(CadData(i, 1))) - 75)
-							Rect.Y = CInt(Int(Val(CadData(i, 2))))
+							Rect.Y = CInt(Int(Math.Min(Val(CadData(i, 2)), Val(CadData(i, 4)))))
 							Rect.Width = 150
 							Rect.Height = CInt(Int(Math.Abs(Val(CadData(i, 2)) - Val(CadData(i, 4)))))
 							g.DrawRectangle(ibPen, Rect)
 						ElseIf Val(CadData(i, 2)) = Val(CadData(i, 4)) Then
-							Rect.X = CInt(Int(Val(CadData(i, 1))))
+							Rect.X = CInt(Int(Math.Min(Val(CadData(i, 1)), Val(CadData(i, 3)))))
 							Rect.Y = CInt(Int(Val(CadData(i, 2))) - 75)
 							Rect.Width = CInt(Int(Math.Abs(Val(CadData(i, 1)) - Val(CadData(i, 3)))))
 							Rect.Height = 150
@@ -107,12 +107,12 @@ Partial Public Class maincad
 							ibPen.Width = 20
 							If Val(CadData(i, 1)) = Val(CadData(i, 3)) Then
 								Rect.X = CInt(Int(Val(CadData(i, 1))) - 65)
-								Rect.Y = CInt(Int(Val(CadData(i, 2))))
+								Rect.Y = CInt(Int(Math.Min(Val(CadData(i, 2)), Val(CadData(i, 4)))))
 								Rect.Width = 130
 								Rect.Height = CInt(Int(Math.Abs(Val(CadData(i, 2)) - Val(CadData(i, 4)))))
 								g.DrawRectangle(ibPen, Rect)
 							ElseIf Val(CadData(i, 2)) = Val(CadData(i, 4)) Then
-								Rect.X = CInt(Int(Val(CadData(i, 1))))
+								Rect.X = CInt(Int(Math.Min(Val(CadData(i, 1)), Val(CadData(i, 3)))))
 								Rect.Y = CInt(Int(Val(CadData(i, 2))) - 65)
 								Rect.Width = CInt(Int(Math.Abs(Val(CadData(i, 1)) - Val(CadData(i, 3)))))
 								Rect.Height = 130
@@ -166,6 +166,8 @@ Partial Public Class maincad
 			Next
 		End If
 		
+		ibPen.Dispose()
+		myBrush4.Dispose()
 	End Sub
 
 End Class
