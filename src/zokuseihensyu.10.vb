@@ -747,7 +747,7 @@ Partial Class zokuseihensyu
 
                                     SutiNyurokuDataCount = 3
                                     ptSakuzu(0).X = Int(WWxx2 * scaleFactor * ibairitu)
-                                    ptSakuzu(0).Y = -Int((WWyy2 - (Val(Me.TextＹ座標基準.Text) * 2)) * scaleFactor * ibairitu)
+                                    ptSakuzu(0).Y = -Int(WWyy2 * scaleFactor * ibairitu)
                                     ptSakuzu(1).X = Int(WWxx2 * scaleFactor * ibairitu)
                                     ptSakuzu(1).Y = Int((WWyy1 - (Val(Me.TextＹ座標基準.Text) * 2)) * scaleFactor * ibairitu)
                                     ptSakuzu(2).X = Int(WWxx1 * scaleFactor * ibairitu)
