@@ -194,6 +194,7 @@ Partial Public Class zokuseihensyu
 
         Exit Sub
 ERR1:
+        FileClose(fileNO)
         MessageBox.Show("「室名一覧.DAT」のファイルが、壊れている可能性があります。" & vbCrLf & vbCrLf & _
                         "一旦フォルダから削除し、新しい「室名一覧.DAT」を、入れて下さい。", "読込不能", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
