@@ -689,9 +689,23 @@ Partial Public Class zokuseihensyu
 
                         End If
 
-                        ' Only codes 1, 3, 5 and 6 check a radio here. Codes 2, 4, 7 and 8
-                        ' kept by the step above pass through without a radio being set in
-                        ' this method.
+                        ' Each code kept by the step above checks its matching radio here.
+                        If Kijunten = 2 Then
+                            Radio基準ＣＤ.Checked = True
+                        End If
+
+                        If Kijunten = 4 Then
+                            Radio基準ＲＭ.Checked = True
+                        End If
+
+                        If Kijunten = 7 Then
+                            Radio基準ＬＤ.Checked = True
+                        End If
+
+                        If Kijunten = 8 Then
+                            Radio基準ＬＵ.Checked = True
+                        End If
+
                         If Kijunten = 1 Then
                             Radio基準ＣＵ.Checked = True
                         End If
