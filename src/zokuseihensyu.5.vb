@@ -34,6 +34,9 @@ Err耐震Ｃｏｎ:
 
         FileClose(fileNO)
 
+        Combo耐震Ｃｏｎ1.Items.Clear()
+        Combo耐震Ｃｏｎ3.Items.Clear()
+
         Dim SagyoStr As String
 
         ' Drops the leading backslash so the message shows only the file name, e.g. "\外面要素.txt"
@@ -110,6 +113,8 @@ Err耐震ConEND:
 Err耐震Ｃｏｎ:
 
         FileClose(fileNO)
+
+        Combo耐震Ｃｏｎ2.Items.Clear()
 
         Dim SagyoStr As String
 
