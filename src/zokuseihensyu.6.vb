@@ -870,6 +870,8 @@ Partial Public Class zokuseihensyu
 			If KaitenChk = False Then
 				gZO.DrawEllipse(LinePen, CInt((chUtilArray(1)) - 50), CInt((chUtilArray(2)) - 50), 100, 100)
 			End If
+			LinePen.Dispose()
+			gZO.Dispose()
 		End If
 	End Sub
 #End Region
