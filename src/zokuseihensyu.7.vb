@@ -19,6 +19,7 @@ Partial Public Class zokuseihensyu
         Dim Ten(2) As Integer
         Dim PenP As Pen
         Dim ua As Integer
+        Dim YukaHenkou As Boolean = False
 
         PenP = New Pen(ColorTranslator.FromOle(RGB(245, 255, 255)))
 
@@ -52,7 +53,7 @@ Partial Public Class zokuseihensyu
                 SentakuKabeNo = WWorkLine
             ElseIf TextＸ座標基準.Text <> Format$((WWxx1 + WWxx2) / 2, "0.0") _
                 Or TextＹ座標基準.Text <> Format$((WWyy1 + WWyy2) / 2, "0.0") Then
-                PenP = New Pen(ColorTranslator.FromOle(RGB(255, 255, 255)))
+                PenP.Color = ColorTranslator.FromOle(RGB(255, 255, 255))
                 PenP.Width = 50
                 gZO.DrawEllipse(PenP, Ten(1) - 50, Ten(2) - 50, 100, 100)
 
@@ -66,8 +67,9 @@ Partial Public Class zokuseihensyu
                 SentakuYukaZahyo(2) = WWxx2
                 SentakuYukaZahyo(3) = WWyy1
                 SentakuYukaZahyo(4) = WWyy2
+                YukaHenkou = True
             Else
-                PenP = New Pen(ColorTranslator.FromOle(RGB(255, 255, 255)))
+                PenP.Color = ColorTranslator.FromOle(RGB(255, 255, 255))
                 PenP.Width = 50
                 gZO.DrawEllipse(PenP, Ten(1) - 50, Ten(2) - 50, 100, 100)
 
@@ -179,7 +181,7 @@ Partial Public Class zokuseihensyu
         TextＹ方向増減.Text = "0.0"
         Text斜め軸増減.Text = "0.0"
 
-        PenP = New Pen(ColorTranslator.FromOle(RGB(0, 0, 255)))
+        PenP.Color = ColorTranslator.FromOle(RGB(0, 0, 255))
 
         ' The text is already rounded to one decimal and Int then floors it, so "250.5" gives 250.
         Ten(1) = Int(Val(TextＸ座標基準.Text))
@@ -197,8 +199,7 @@ Partial Public Class zokuseihensyu
                 End If
             End If
         ElseIf WorkSentakuSyile = 0 Or WorkSentakuSyile = 6 Then
-            If SentakuYukaZahyo(1) <> WWxx1 Or SentakuYukaZahyo(2) <> WWxx2 _
-                Or SentakuYukaZahyo(3) <> WWyy1 Or SentakuYukaZahyo(4) <> WWyy2 Then
+            If YukaHenkou Then
 
                 If KaitenChk = False Then
                     gZO.DrawEllipse(PenP, Ten(1) - 50, Ten(2) - 50, 100, 100)
@@ -207,6 +208,8 @@ Partial Public Class zokuseihensyu
             End If
         End If
 
+        gZO.Dispose()
+        PenP.Dispose()
         Exit Sub
 
     End Sub
