@@ -62,9 +62,7 @@ Partial Public Class maincad
     End Sub
 
     Private Sub 平面図ＤＸＦ出力()
-        Dim duplicateTV32 As String = ""
-        Dim duplicateTV33 As String = ""
-        Dim duplicateTV34 As String = ""
+        Dim dxfFileName As String = ""
         Dim dp1 As Integer = 0
         Dim dp2 As Integer = 0
         ' PTypeChk = 1 blocks export. After Pswkakunin1 runs, PTypeChk must equal 10, or the
@@ -143,25 +141,25 @@ L0:     '<<<----- V5.17改善
         If FileName = "" Then
             SaveFileDialog1.FileName = ""
         Else
-            duplicateTV34 = (FileName)
+            dxfFileName = FileName
             ' The default name is cut at the first dot, so "a.b.tv5" is offered as "a".
-            duplicateTV34 = Microsoft.VisualBasic.Left(duplicateTV34, InStr(duplicateTV34, ".") - 1)
-            SaveFileDialog1.FileName = duplicateTV34
+            dxfFileName = Microsoft.VisualBasic.Left(dxfFileName, InStr(dxfFileName, ".") - 1)
+            SaveFileDialog1.FileName = dxfFileName
         End If
 
         Dim res As DialogResult
         res = (SaveFileDialog1.ShowDialog())
 
         If res = Windows.Forms.DialogResult.OK Then
-            duplicateTV34 = SaveFileDialog1.FileName
+            dxfFileName = SaveFileDialog1.FileName
             dp1 = 1
             ' Counts the "\" separators in the chosen path. A path with 10 separators ends with
             ' dp1 = 11 and is accepted. With 11 or more separators, dp1 reaches 12 and the save is
             ' refused.
             Do
-                If InStr(duplicateTV34, "\") > 0 Then
-                    dp2 = InStr(duplicateTV34, "\")
-                    duplicateTV34 = Mid(duplicateTV34, dp2 + 1)
+                If InStr(dxfFileName, "\") > 0 Then
+                    dp2 = InStr(dxfFileName, "\")
+                    dxfFileName = Mid(dxfFileName, dp2 + 1)
                 Else
                     Exit Do
                 End If
@@ -229,7 +227,7 @@ L1:
     Private Sub 新規作成ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 新規作成ToolStripMenuItem.Click, ToolStrip新規作成.Click
 
         '＊＊＊　平面図作成フラグ有効・無効処理は、保存フラグに移行　＊＊＊
-        Dim duplicateTV33 As String = ""
+        Dim lockFile As String = ""
         Dim ans As DialogResult
         ans = MessageBox.Show("新規にＤＡＴＡを作成できるように、" & vbCr & _
                               "デフォルト状態にします。" & vbCr & _
@@ -242,8 +240,8 @@ L1:
         ' The lock is deleted only when this instance owns it. A read-only session leaves the
         ' other host's lock in place.
         If HAYAIMONOGATI = True Then
-            duplicateTV33 = Dir(KanriPCname, FileAttribute.Hidden)
-            If duplicateTV33 <> "" Then
+            lockFile = Dir(KanriPCname, FileAttribute.Hidden)
+            If lockFile <> "" Then
                 ' The file attribute is reset to normal before the lock is deleted.
                 SetAttr(KanriPCname, vbNormal)
                 File.Delete(KanriPCname)
@@ -362,9 +360,9 @@ L1:
     Private Sub Panelドラッグドロップ_DragDrop(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Panelドラッグドロップ.DragDrop
         Dim parts() As String        ' 文字列を入れる動的これ配列を作成する
         Dim n1 As Integer
-        Dim duplicateTV32 As String = ""
-        Dim duplicateTV33 As String = ""
-        Dim duplicateTV34 As String = ""
+        Dim dropFile As String = ""
+        Dim lockFile As String = ""
+        Dim ownLockFile As String = ""
         Dim 現在時間 As Date
         Dim Rx1(2) As String
         ListBox1.Items.Clear()           ' リストボックスを一度クリア
@@ -383,26 +381,26 @@ L1:
             MessageBox.Show("ファイルが複数のため、読み込みできません。", "注意", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
-        duplicateTV32 = ListBox1.Items(0).ToString()
+        dropFile = ListBox1.Items(0).ToString()
 
-        If LCase(Microsoft.VisualBasic.Right(duplicateTV32, 3)) = "tv5" Then '-----------------
+        If LCase(Microsoft.VisualBasic.Right(dropFile, 3)) = "tv5" Then '-----------------
             ' The lock file sits beside the data file, with "$" before the extension:
             ' "C:\data\house.tv5" becomes "C:\data\house.$tv5". Left keeps everything up to and
             ' including the dot, and "$tv5" is appended.
-            YomikomiFileName = Microsoft.VisualBasic.Left(duplicateTV32, Len(duplicateTV32) - 3)
+            YomikomiFileName = Microsoft.VisualBasic.Left(dropFile, Len(dropFile) - 3)
             YomikomiFileName = YomikomiFileName & "$tv5"
             ' Dir returns "" when no lock file exists, which means no computer has this file open.
             ' Passing the Hidden attribute lets Dir find the lock even though it is hidden.
-            duplicateTV33 = Dir(YomikomiFileName, FileAttribute.Hidden)
+            lockFile = Dir(YomikomiFileName, FileAttribute.Hidden)
             現在時間 = DateTime.Now
             KIdoDate = 現在時間.ToLongDateString()
             KidoTime = 現在時間.ToLongTimeString()
-            If duplicateTV33 = "" Then
+            If lockFile = "" Then
                 ' Before this computer takes a new lock, it removes the lock it holds on the
                 ' previous file. It only does this when HAYAIMONOGATI says the lock is its own.
                 If HAYAIMONOGATI = True Then
-                    duplicateTV34 = Dir(KanriPCname, FileAttribute.Hidden)
-                    If duplicateTV34 <> "" Then
+                    ownLockFile = Dir(KanriPCname, FileAttribute.Hidden)
+                    If ownLockFile <> "" Then
                         SetAttr(KanriPCname, vbNormal)
                         File.Delete(KanriPCname)
                     End If
@@ -465,10 +463,10 @@ L1:
         Else                                                                                                                '-----------------
             ' A .tv3 file takes no lock. Any lock held on the previous file is released and the
             ' lock state is cleared.
-            If LCase(Microsoft.VisualBasic.Right(duplicateTV32, 3)) = "tv3" Then
+            If LCase(Microsoft.VisualBasic.Right(dropFile, 3)) = "tv3" Then
                 If HAYAIMONOGATI = True Then
-                    duplicateTV34 = Dir(KanriPCname, FileAttribute.Hidden)
-                    If duplicateTV34 <> "" Then
+                    ownLockFile = Dir(KanriPCname, FileAttribute.Hidden)
+                    If ownLockFile <> "" Then
                         SetAttr(KanriPCname, vbNormal)
                         File.Delete(KanriPCname)
                     End If
@@ -500,19 +498,19 @@ L1:
         GamenHyojiChk = False
         FileName = ""
         FileChk = 110
-        ' duplicateTV32 was changed by the branches above, so the path is read again from the list
+        ' dropFile was changed by the branches above, so the path is read again from the list
         ' box.
-        duplicateTV32 = ListBox1.Items(0).ToString()
-        If LCase(Microsoft.VisualBasic.Right(duplicateTV32, 3)) = "tv5" Then '-----------------
+        dropFile = ListBox1.Items(0).ToString()
+        If LCase(Microsoft.VisualBasic.Right(dropFile, 3)) = "tv5" Then '-----------------
             Call data_read()
         Else                                                                                 '-----------------
-            If LCase(Microsoft.VisualBasic.Right(duplicateTV32, 3)) = "tv3" Then
+            If LCase(Microsoft.VisualBasic.Right(dropFile, 3)) = "tv3" Then
                 Call data_read()
             End If
         End If                                                                               '-----------------
 
         DATADRIVE = ""
-        duplicateTV32 = ListBox1.Items(0).ToString()
+        dropFile = ListBox1.Items(0).ToString()
 
         RirekiName = ListBox1.Items(0).ToString()                           ' $Nameの作成のため変数に移行
 
@@ -520,9 +518,9 @@ L1:
         ' Splits the dropped path into folder and file name. "C:\a\b\x.tv5" gives DATADRIVE
         ' "C:\a\b\" and file name "x.tv5". Only the first 11 separators are moved into DATADRIVE.
         For n1 = 0 To 10
-            If InStr(duplicateTV32, "\") > 0 Then
-                DATADRIVE = DATADRIVE & Microsoft.VisualBasic.Left(duplicateTV32, InStr(duplicateTV32, "\"))
-                duplicateTV32 = Mid(duplicateTV32, InStr(duplicateTV32, "\") + 1)
+            If InStr(dropFile, "\") > 0 Then
+                DATADRIVE = DATADRIVE & Microsoft.VisualBasic.Left(dropFile, InStr(dropFile, "\"))
+                dropFile = Mid(dropFile, InStr(dropFile, "\") + 1)
             Else
                 Exit For
             End If
@@ -530,7 +528,7 @@ L1:
         ' Removes the trailing "\" left by the loop, so "C:\a\b\" becomes "C:\a\b".
         DATADRIVE = Microsoft.VisualBasic.Left(DATADRIVE, Len(DATADRIVE) - 1)
 
-        FileName = duplicateTV32
+        FileName = dropFile
         読込リスト作成()
         履歴リスト読込()
         YukaMensekiSantei()
