@@ -479,8 +479,8 @@ JIKANSETTEIY1:
             If LCase(Strings.Right(KanrenFileName, 3)) = "tv5" Then
                 'ファイルは tv5 です
                 YomikomiFileName1 = KanrenFileName
-                ' Each pass strips one folder. A path with more than 11 backslashes still has one
-                ' after the loop and is refused as too deep. "C:\a\b\plan.tv5" needs three passes.
+                ' Each pass strips one folder. A path with 11 or more backslashes is refused as too deep,
+                ' as in the open dialog. "C:\a\b\plan.tv5" needs three passes.
                 For fcl = 1 To 11
                     If InStr(YomikomiFileName1, "\") > 0 Then
                         spacei = InStr(YomikomiFileName1, "\")
