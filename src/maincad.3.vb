@@ -249,7 +249,7 @@ JIKANSETTEIY1:
             MessageBox.Show("設定されていたドライブ・フォルダが、見つかりません。" & vbCr & _
                             "ネットワークドライブの場合、そのドライブに接続されていません。" & vbCr & _
                             vbCr & _
-                            "デフォルトのフォルダに変更します。", "注意", CType(MessageBoxButtons.OK, MessageBoxButtons), CType(MessageBoxIcon.Exclamation, MessageBoxIcon))
+                            "デフォルトのフォルダに変更します。", "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             DATADRIVE = KihonFolder
         End If
 
@@ -370,7 +370,7 @@ JIKANSETTEIY1:
                                         "でも変更できます。" & vbCr & vbCr & _
                                         "あと " & 3 - spacei & " 回表示します。" & vbCr & vbCr & _
                                         "表示しなくてよい場合は、「キャンセル」" & vbCr & _
-                                        "して下さい。", "文字表示", CType(MessageBoxButtons.YesNoCancel, MessageBoxButtons), CType(MessageBoxIcon.Question, MessageBoxIcon), CType(MessageBoxDefaultButton.Button1, MessageBoxDefaultButton))
+                                        "して下さい。", "文字表示", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
                     Case DialogResult.Yes
                         NanameMojiHyojiChk = True
                         KankyoSettei(59) = 1
@@ -396,7 +396,7 @@ JIKANSETTEIY1:
                                "規定（100%）に戻して下さい。" & vbCr & vbCr & _
                                "あと " & 3 - spacei & " 回表示します。" & vbCr & vbCr & _
                                "表示しなくてよい場合は、「キャンセル」" & vbCr & _
-                               "して下さい。", "注意", CType(MessageBoxButtons.OKCancel, MessageBoxButtons), CType(MessageBoxIcon.Exclamation, MessageBoxIcon), CType(MessageBoxDefaultButton.Button1, MessageBoxDefaultButton)) = DialogResult.OK Then
+                               "して下さい。", "注意", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) = DialogResult.OK Then
             Else
                 KankyoSettei(467) = 5 'チェック
             End If
@@ -414,7 +414,7 @@ JIKANSETTEIY1:
                                "その他のWindowsでは、有効でないと思われます。" & vbCr & vbCr & _
                                "あと " & 3 - spacei & " 回表示します。" & vbCr & vbCr & _
                                "表示しなくてよい場合は、「キャンセル」して下さい。" & vbCr & vbCr & _
-                               "この内容は、「ヘルプ」でも、確認可能です。", "注意", CType(MessageBoxButtons.OKCancel, MessageBoxButtons), CType(MessageBoxIcon.Exclamation, MessageBoxIcon), CType(MessageBoxDefaultButton.Button1, MessageBoxDefaultButton)) = DialogResult.OK Then
+                               "この内容は、「ヘルプ」でも、確認可能です。", "注意", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) = DialogResult.OK Then
             Else
                 KankyoSettei(465) = 5 'チェック
             End If
@@ -429,7 +429,7 @@ JIKANSETTEIY1:
                                 "「Wee2012データ出力」で表示される注意書きを" & vbCr & _
                                 "よく読んでください。" & vbCr & vbCr & _
                                 "あと " & 3 - spacei & " 回表示します。" & vbCr & _
-                                "表示しなくてよい場合は、「キャンセル」して下さい。", "注意", CType(MessageBoxButtons.OKCancel, MessageBoxButtons), CType(MessageBoxIcon.Exclamation, MessageBoxIcon), CType(MessageBoxDefaultButton.Button1, MessageBoxDefaultButton)) = DialogResult.OK Then
+                                "表示しなくてよい場合は、「キャンセル」して下さい。", "注意", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) = DialogResult.OK Then
             Else
                 KankyoSettei(496) = 5 'チェック
             End If
@@ -444,7 +444,7 @@ JIKANSETTEIY1:
                                "環境設定「DATA・Printer」の「床入力図室名リスト」の" & vbCr & _
                                "チェック有無で、変更できます。" & vbCr & vbCr & _
                                "あと " & 3 - spacei & " 回表示します。" & vbCr & _
-                               "表示しなくてよい場合は、「キャンセル」して下さい。", "情報", CType(MessageBoxButtons.OKCancel, MessageBoxButtons), CType(MessageBoxIcon.Information, MessageBoxIcon), CType(MessageBoxDefaultButton.Button1, MessageBoxDefaultButton)) = DialogResult.OK Then
+                               "表示しなくてよい場合は、「キャンセル」して下さい。", "情報", MessageBoxButtons.OKCancel, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1) = DialogResult.OK Then
             Else
                 KankyoSettei(466) = 5 'チェック
             End If
@@ -489,7 +489,7 @@ JIKANSETTEIY1:
                         GoTo FFFL20
                     End If
                 Next fcl
-                MessageBox.Show("フォルダの階層が深すぎて、読込できません。", "注意", CType(MessageBoxButtons.OK, MessageBoxButtons), CType(MessageBoxIcon.Exclamation, MessageBoxIcon))
+                MessageBox.Show("フォルダの階層が深すぎて、読込できません。", "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 GoTo EEEFL1
 FFFL20:
                 ' The lock file sits beside the data file with "tv5" replaced by "$tv5", e.g.
@@ -527,8 +527,8 @@ FFFL20:
                         If MessageBox.Show("既に、このＰＣで、開いています。" & vbCr & vbCr & _
                                    "もし、先回不具合が有り、このＰＣで開いていない場合でも" & vbCr & _
                                    "表示される場合は、強制的に読み込むことができます。" & vbCr & vbCr & _
-                                   "読み込みしますか？" & vbCr, "確認", CType(MessageBoxButtons.YesNo, MessageBoxButtons), CType(MessageBoxIcon.Question, MessageBoxIcon), MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
-                            If MessageBox.Show("選択したファイルを、強制的に読み込みますか？" & vbCr, "確認", CType(MessageBoxButtons.YesNo, MessageBoxButtons), CType(MessageBoxIcon.Question, MessageBoxIcon), MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
+                                   "読み込みしますか？" & vbCr, "確認", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
+                            If MessageBox.Show("選択したファイルを、強制的に読み込みますか？" & vbCr, "確認", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
                                 HAYAIMONOGATI = True
                                 KanriPCname = YomikomiFileName
                             Else
@@ -540,7 +540,7 @@ FFFL20:
                     ElseIf Hostname <> ZZ(0) Then
                         If MessageBox.Show("既に、" & ZZ(0) & "で、開いています。" & vbCr & vbCr & _
                                    "読込専用で、開きますか？" & vbCr & _
-                                   "保存はできません。", "情報", CType(MessageBoxButtons.YesNo, MessageBoxButtons), CType(MessageBoxIcon.Question, MessageBoxIcon), MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
+                                   "保存はできません。", "情報", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
                             HAYAIMONOGATI = False
                             KanriPCname = YomikomiFileName
                         Else
@@ -551,7 +551,7 @@ FFFL20:
                 VELRAVEL3Chk = False
                 Call data_read()
             Else
-                MessageBox.Show("選択したファイルは、読み込みできません。", "読込エラー", CType(MessageBoxButtons.OK, MessageBoxButtons), CType(MessageBoxIcon.Error, MessageBoxIcon))
+                MessageBox.Show("選択したファイルは、読み込みできません。", "読込エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 GoTo EEEFL1
             End If
             DATADRIVE = ""
