@@ -103,7 +103,7 @@ Friend Module Board
     End Function
 End Module
 
-''' <summary>Drawing-board input (H1-H5) and navigation (G1-G4), from 1階 and a category.</summary>
+''' <summary>Drawing-board input and navigation, from 1階 and a category.</summary>
 Public Class BoardTests
     <Fact>
     Public Sub Rectangle_floor_takes_two_corners_on_the_grid_and_shows_its_area()

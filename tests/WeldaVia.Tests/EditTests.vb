@@ -1,6 +1,6 @@
 Imports WeldaVia
 
-''' <summary>Edit menu (D1-D10) and view menu (E1-E2) on plans made on the board.</summary>
+''' <summary>Edit menu and view menu on plans made on the board.</summary>
 Public Class EditTests
     <Fact>
     Public Sub Undo_by_toolbar_menu_and_Esc_takes_back_the_last_floor_or_wall()
@@ -71,7 +71,7 @@ Public Class EditTests
                    Dim f = Board.Floor1()
                    Board.ClickAt(3640, 3640) : Board.ClickAt(7280, 6370)
                    Dim start = Board.Rows(2)
-                   ' D3: offset typed in zokuseihensyu1, all floors
+                   ' offset typed in zokuseihensyu1, all floors
                    App.Click(f.全ＤＡＴＡToolStripMenuItem)
                    Dim d = Global.WeldaVia.My.MyProject.Forms.zokuseihensyu1
                    d.Text移動Ｘ.Text = "-910" : d.Text移動Ｙ.Text = "455"
@@ -82,7 +82,7 @@ Public Class EditTests
                    Assert.True(f.main_bord.Enabled AndAlso f.編集ToolStripMenuItem.Enabled)
                    App.Click(f.前に戻すToolStripMenuItem)
                    Assert.Equal(start, Board.Rows(2))
-                   ' D4: from one picked point to another
+                   ' from one picked point to another
                    App.Click(f.全ＤＡＴＡ２ToolStripMenuItem)
                    Board.ClickAt(3640, 3640) : Board.ClickAt(1820, 1820)
                    Assert.Contains("1820,1820-5460,1820", Board.Rows(2))
@@ -90,7 +90,7 @@ Public Class EditTests
                    Assert.True(f.GroupBox2.Enabled)
                    App.Click(f.前に戻す２ToolStripMenuItem)
                    Assert.Equal(start, Board.Rows(2))
-                   ' D5: the centre of floor 1 to the grid crossing near the origin
+                   ' the centre of floor 1 to the grid crossing near the origin
                    Ui.Answer(DialogResult.Yes)
                    App.Click(f.原点自動移動するToolStripMenuItem)
                    Assert.Equal({"-1820,-1820--1820,910", "1820,-1820-1820,910", "-1820,-1820-1820,-1820", "-1820,910-1820,910"}, Board.Rows(2))

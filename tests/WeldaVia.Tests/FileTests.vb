@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Reflection
 Imports WeldaVia
 
-''' <summary>File, history and background-data jobs (JOBS.md B1-B16, C1-C3, F3), run from the program's start.</summary>
+''' <summary>File, history and background-data jobs, run from the program's start.</summary>
 Public Class FileTests
     ''' <summary>
     ''' Writes a two-storey plan the way savefileALL (maincad.73.vb) writes one: two Object arrays
@@ -147,7 +147,7 @@ Public Class FileTests
         Assert.Equal(System.Net.Dns.GetHostName(), File.ReadAllLines(LockOf(plan))(0))
     End Sub
 
-    ' ---- B2 / issue 4: open through the dialog ----
+    ' ---- open through the dialog ----
 
     <Fact>
     Public Sub Open_a_tv5_loads_the_plan_and_takes_its_lock()
@@ -288,7 +288,7 @@ Public Class FileTests
                End Sub)
     End Sub
 
-    ' ---- B1 ----
+    ' ---- new plan ----
 
     <Fact>
     Public Sub New_clears_the_plan_and_releases_the_lock()
@@ -305,7 +305,7 @@ Public Class FileTests
                End Sub)
     End Sub
 
-    ' ---- B3, B4 ----
+    ' ---- default and retreat folders, data folder to the clipboard ----
 
     <Fact>
     Public Sub Default_and_retreat_folders_swap_the_open_folder()
@@ -360,7 +360,7 @@ Public Class FileTests
                End Sub)
     End Sub
 
-    ' ---- B5, B6, B11, B12: the trial refuses ----
+    ' ---- the trial refuses to save and export ----
 
     Private Shared Function OpenOnFloor1(plan As String) As maincad
         Dim f = StartFresh()
@@ -397,7 +397,7 @@ Public Class FileTests
                End Sub)
     End Sub
 
-    ' ---- B7: DXF as background data, five origins ----
+    ' ---- DXF as background data, five origins ----
 
     <Theory>
     <InlineData("原点左上", 0, -4000)>
@@ -466,7 +466,7 @@ Public Class FileTests
                End Sub)
     End Sub
 
-    ' ---- B8, B9, B10 ----
+    ' ---- background data saved, discarded, reloaded ----
 
     <Fact>
     Public Sub Background_data_is_saved_discarded_and_reloaded()
@@ -505,7 +505,7 @@ Public Class FileTests
                End Sub)
     End Sub
 
-    ' ---- B13, B14 ----
+    ' ---- wall and floor tidy-up ----
 
     <Theory>
     <InlineData(False, "情報: 耐力壁は、重複していません。")>
@@ -539,7 +539,7 @@ Public Class FileTests
                End Sub)
     End Sub
 
-    ' ---- B15, B16 ----
+    ' ---- settings deleted, folders browsed ----
 
     <Fact>
     Public Sub Delete_settings_removes_the_file_and_closes()
@@ -574,7 +574,7 @@ Public Class FileTests
                End Sub)
     End Sub
 
-    ' ---- C1, C2, C3 ----
+    ' ---- recent files ----
 
     <Fact>
     Public Sub A_recent_entry_reopens_its_plan()
@@ -627,7 +627,7 @@ Public Class FileTests
                End Sub)
     End Sub
 
-    ' ---- F3 ----
+    ' ---- drop on the help panel ----
 
     <Fact>
     Public Sub A_tv5_dropped_on_the_help_panel_is_opened()

@@ -1,7 +1,7 @@
 Imports System.IO
 Imports WeldaVia
 
-''' <summary>J1 building overview, J2 deterioration survey (RekkaKeisan), J3 ground and foundation.</summary>
+''' <summary>Building overview, deterioration survey (RekkaKeisan), ground and foundation.</summary>
 Public Class OverviewTests
     Private Shared Function Check(f As maincad, name As String) As CheckBox
         Return CType(f.Controls.Find(name, True).Single(), CheckBox)

@@ -1,7 +1,7 @@
 Imports System.IO
 Imports WeldaVia
 
-''' <summary>F1 settings dialog kankyo, F2 file association, F4 help notices, F5 version dialog.</summary>
+''' <summary>Settings dialog kankyo, file association, help notices, version dialog.</summary>
 Public Class SettingsTests
     Private Shared ReadOnly Property Dialog As kankyo
         Get
