@@ -360,13 +360,13 @@ ex1:
         myPen.Dispose()
     End Sub
     ''' <summary>
-    ''' Resets every row of kind 7, selected or not.
+    ''' Resets every row of kind 7 or 74, selected or not.
     ''' </summary>
     Private Sub HariSentakuKaijo()
         Dim i As Integer
         For i = 1 To LineCount
 
-            If CadData(i, 0) = 7 Then
+            If CadData(i, 0) = 7 Or CadData(i, 0) = 74 Then
                 CadData(i, 7) = 31
                 CadData(i, 10) = 0
 

@@ -313,6 +313,26 @@ Partial Public Class maincad
             ' Paired with the flip at the end, as in KabeBairituHyoji2.
             gM.ScaleTransform(1, -1)
 
+            ' The label is the sum over the three sides, worked out as in KabeBairituHyoji2.
+            For i = 27 To 29
+                If Val(ItijiData(KabeNumber, i)) = 60 Then
+                    KabeKyodo2 = ItijiData(KabeNumber, i - 14)
+                ElseIf Val(ItijiData(KabeNumber, i)) = -1 Then
+                    KabeKyodo2 = "0"
+                Else
+                    KabeKyodo1 = ItijiData(KabeNumber, i)
+                    KabeTuyosaSantei()
+                End If
+                moji = CStr(Val(moji) + Val(KabeKyodo2))
+            Next
+            If Len(moji) < 4 Then moji = Format(Val(moji), "0.0")
+            If Val(moji) > 10 Then moji = "10.0"
+            If ItijiData(KabeNumber, 27) = 1 And ItijiData(KabeNumber, 28) = 1 And ItijiData(KabeNumber, 29) = 1 Then moji = "2.0"
+            If ItijiData(KabeNumber, 27) = 58 Then
+                moji = "窓"
+            ElseIf ItijiData(KabeNumber, 27) = 59 Then
+                moji = "掃出"
+            End If
 
             MS = gM.MeasureString(moji, fontTyusin, 3000, mojiFormat)
             If ItijiData(KabeNumber, 12) = 1 Then

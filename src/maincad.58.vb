@@ -61,7 +61,7 @@ Partial Public Class maincad
                 ' A triangular floor must have exactly three records.
                 If Kakuyuka_Kazu <> 3 Then
                     For a = 1 To LineCount
-                        If CadData(a, 0) = 5 And CadData(a, 9) = i Then
+                        If (CadData(a, 0) = 5 Or CadData(a, 0) = 51) And CadData(a, 9) = i Then
                             For aa = 0 To 29
                                 CadData(a, aa) = 0
                             Next

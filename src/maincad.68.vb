@@ -82,22 +82,22 @@ Partial Public Class maincad
                                 ' Checks that an end point lies on the other line. For example,
                                 ' with w4 = 0.5 from (0,0), the point (40,20) is expected at 20 ±
                                 ' SakuzuGosa.
-                                If CadData(ctr, 1) >= CadData(ctr2, 1) + SakuzuGosa And CadData(ctr, 1) <= CadData(ctr2, 3) - SakuzuGosa Then
+                                If CadData(ctr, 1) >= Math.Min(Val(CadData(ctr2, 1)), Val(CadData(ctr2, 3))) + SakuzuGosa And CadData(ctr, 1) <= Math.Max(Val(CadData(ctr2, 1)), Val(CadData(ctr2, 3))) - SakuzuGosa Then
                                     '線2にある
                                     If CadData(ctr, 2) >= ((CadData(ctr, 1) - CadData(ctr2, 1)) * w4 + CadData(ctr2, 2)) - SakuzuGosa _
                                         And CadData(ctr, 2) <= (((CadData(ctr, 1) - CadData(ctr2, 1)) * w4 + CadData(ctr2, 2)) + SakuzuGosa) Then
                                         '線2にある
                                         GoTo tareka
                                     End If
-                                ElseIf CadData(ctr, 3) >= CadData(ctr2, 1) + SakuzuGosa And CadData(ctr, 3) <= CadData(ctr2, 3) - SakuzuGosa Then
+                                ElseIf CadData(ctr, 3) >= Math.Min(Val(CadData(ctr2, 1)), Val(CadData(ctr2, 3))) + SakuzuGosa And CadData(ctr, 3) <= Math.Max(Val(CadData(ctr2, 1)), Val(CadData(ctr2, 3))) - SakuzuGosa Then
                                     '線2にある
                                     If CadData(ctr, 4) >= ((CadData(ctr, 3) - CadData(ctr2, 1)) * w4 + CadData(ctr2, 2)) - SakuzuGosa _
                                         And CadData(ctr, 4) <= (((CadData(ctr, 3) - CadData(ctr2, 1)) * w4 + CadData(ctr2, 2)) + SakuzuGosa) Then
                                         '線2にある
                                         GoTo tareka
                                     End If
-                                ElseIf CadData(ctr2, 1) >= CadData(ctr, 1) - SakuzuGosa And CadData(ctr2, 1) <= CadData(ctr, 3) + SakuzuGosa _
-                                And CadData(ctr2, 3) >= CadData(ctr, 1) - SakuzuGosa And CadData(ctr2, 3) <= CadData(ctr, 3) + SakuzuGosa Then
+                                ElseIf CadData(ctr2, 1) >= Math.Min(Val(CadData(ctr, 1)), Val(CadData(ctr, 3))) - SakuzuGosa And CadData(ctr2, 1) <= Math.Max(Val(CadData(ctr, 1)), Val(CadData(ctr, 3))) + SakuzuGosa _
+                                And CadData(ctr2, 3) >= Math.Min(Val(CadData(ctr, 1)), Val(CadData(ctr, 3))) - SakuzuGosa And CadData(ctr2, 3) <= Math.Max(Val(CadData(ctr, 1)), Val(CadData(ctr, 3))) + SakuzuGosa Then
                                     '線1にある
                                     If CadData(ctr2, 2) >= ((CadData(ctr2, 1) - CadData(ctr, 1)) * w3 + CadData(ctr, 2)) - SakuzuGosa _
                                         And CadData(ctr2, 2) <= (((CadData(ctr2, 1) - CadData(ctr, 1)) * w3 + CadData(ctr, 2)) + SakuzuGosa) Then
@@ -187,8 +187,6 @@ tareka:
             End If
         End If
         EriaSerchChk = False
-        LineCount = LineCount + ItijiDataCount
-        ' Reset only after LineCount has used the count.
         ItijiDataCount = 0
         GamenSaihyoji()
 

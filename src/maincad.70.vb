@@ -327,12 +327,12 @@ Partial Public Class maincad
                         myPen.DashStyle = System.Drawing.Drawing2D.DashStyle.Dash
 
                         ' GridDash counts dashed lines, and when it reaches 3 the next line is
-                        ' solid. Starting it at 1 puts the first solid line at the third step,
-                        ' which is 2 * GRID.
+                        ' solid. Starting and restarting it at 1 puts a solid line at every
+                        ' third step, that is every 2 * GRID.
                         GridDash += 1
                         If GridDash = 3 Then
                             GridColorChk = 0
-                            GridDash = 0
+                            GridDash = 1
                         End If
 
                         'グリッドが細かい場合は表示を減らす
@@ -415,7 +415,7 @@ Partial Public Class maincad
                         GridDash += 1
                         If GridDash = 3 Then
                             GridColorChk = 0
-                            GridDash = 0
+                            GridDash = 1
                         End If
 
                         'グリッドが細かい場合は表示を減らす

@@ -34,14 +34,14 @@ Partial Public Class zokuseihensyu
     End Sub
 
     ''' <summary>
-    ''' Every kind 7 row is reset to 31 and has column 10 cleared, whatever its current column 7
+    ''' Every kind 7 or 74 row is reset to 31 and has column 10 cleared, whatever its current column 7
     ''' value.
     ''' </summary>
     Private Sub HariSentakuKaijo()
         Dim Syunyu As Integer
 
         For Syunyu = 1 To LineCount
-            If CadData(Syunyu, 0) = 7 Then
+            If CadData(Syunyu, 0) = 7 Or CadData(Syunyu, 0) = 74 Then
                 CadData(Syunyu, 7) = 31
                 CadData(Syunyu, 10) = 0
             End If

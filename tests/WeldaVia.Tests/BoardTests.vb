@@ -181,12 +181,37 @@ Public Class BoardTests
                    Board.ClickAt(0, 0) : Board.ClickAt(910, 0)
                    Assert.Equal({"910,0-910,1820", "2730,0-2730,1820", "910,0-2730,0", "910,1820-2730,1820"}, Board.Rows(2))
                    f.RadioButton複写.Checked = True
+                   ' Cancelled after its base point, a copy adds no line.
+                   Board.ClickAt(1820, 910) : Board.ClickAt(910, 0)
+                   Dim lines = LineCount
+                   Board.ClickAt(0, 0, MouseButtons.Right)
+                   Assert.Equal(lines, LineCount)
                    Board.ClickAt(1820, 910)
                    Board.ClickAt(910, 0) : Board.ClickAt(910, -2730) : Board.ClickAt(910, -5460)
                    Board.ClickAt(0, 0, MouseButtons.Right) : Board.ClickAt(0, 0, MouseButtons.Right)
                    Assert.Equal(12, Board.Rows(2).Count)
                    Assert.Contains("910,-5460-2730,-5460", Board.Rows(2))
                    Assert.Equal("9.94", f.Label壁量Ｘ.Text)
+                   ' A wall held for a move shows its multiplier above it, here side 2 at 2.5.
+                   f.RadioButton壁入力.Checked = True
+                   f.RadioButton壁20.Checked = True
+                   Board.ClickAt(0, 5460) : Board.ClickAt(3640, 5460)
+                   Board.CloseAttr()
+                   CadData(LineCount, 27) = -1 : CadData(LineCount, 28) = 60 : CadData(LineCount, 29) = -1 : CadData(LineCount, 14) = 2.5
+                   f.RadioButton移動.Checked = True
+                   ' Dragged without a pause: the highlight is drawn on the screen until the next repaint.
+                   Board.Raise("Move", Board.Pt(-500, 5000)) : Board.Raise("Down", Board.Pt(-500, 5000))
+                   Board.Raise("Move", Board.Pt(4000, 6000)) : Board.Raise("Up", Board.Pt(4000, 6000))
+                   Dim label = 0
+                   Using shot As New Bitmap(20, 10), g = Graphics.FromImage(shot)
+                       g.CopyFromScreen(f.main_bord.PointToScreen(Board.Pt(1820 - 300, 5460 + 400)), Point.Empty, shot.Size)
+                       For x = 0 To 19
+                           For y = 0 To 9
+                               If shot.GetPixel(x, y).ToArgb() = Color.Magenta.ToArgb() Then label += 1
+                           Next
+                       Next
+                   End Using
+                   Assert.True(label > 5, label.ToString())
                End Sub)
     End Sub
 
@@ -369,6 +394,15 @@ Public Class BoardTests
                    Board.ClickAt(1700, 120)
                    Board.ClickAt(3500, -90)
                    Assert.Equal({"1820,0-3640,0"}, Board.Rows(74))
+                   f.RadioButtonグリッド.Checked = True
+                   Board.ClickAt(1820, 1820) : Board.ClickAt(3640, 1820)
+                   ' Picking one hanging wall and then the other leaves only the second selected.
+                   f.RadioButton選択.Checked = True
+                   Board.ClickAt(2730, 0) : Board.ClickAt(2730, 1820)
+                   Assert.Equal({"1820,0-3640,0", "1820,1820-3640,1820"}, Board.Rows(74))
+                   Assert.Equal({0, 4}, {CadData(LineCount - 1, 10), CadData(LineCount, 10)})
+                   Board.CloseAttr()
+                   Assert.Equal(0, CadData(LineCount, 10))
                End Sub)
     End Sub
 

@@ -248,6 +248,9 @@ Public Class EditTests
                    Assert.False(f.RadioButtonグリッド.Enabled)
                    App.Click(f.グリッド表示ToolStripMenuItem)
                    Assert.Equal(grid, Board.Ink())
+                   ' Split in three, every third line (each 2 x 455) is solid: 1820 is, 2123 is not.
+                   f.RadioButton３分割.Checked = True
+                   Assert.Equal({True, False, True, False}, {Solid(f, 1820, True), Solid(f, 2123, True), Solid(f, 1820, False), Solid(f, 2123, False)})
                    f.RadioButton補助線.Checked = True
                    Board.ClickAt(-3640, 0) : Board.ClickAt(3640, 2730)
                    Dim aux = Board.Ink()
@@ -278,4 +281,15 @@ Public Class EditTests
                    Assert.Equal({True, False, False}, {f.一般表示ToolStripMenuItem.Checked, f.一般バックデータ表示ToolStripMenuItem.Checked, f.バックデータ表示ToolStripMenuItem.Checked})
                End Sub)
     End Sub
+
+    ''' <summary>Whether the board shows the line through plan x = at (vertical) or y = at without a gap along 1820 mm (a pixel either side taken).</summary>
+    Private Shared Function Solid(f As maincad, at As Double, vertical As Boolean) As Boolean
+        Dim bmp = CType(f.main_bord.Image, Bitmap)
+        For t = 100 To 1920 Step 20
+            Dim p = If(vertical, Board.Pt(at, t), Board.Pt(t, at))
+            Dim d = If(vertical, New Size(1, 0), New Size(0, 1))
+            If bmp.GetPixel(p.X, p.Y).A = 0 And bmp.GetPixel((p - d).X, (p - d).Y).A = 0 And bmp.GetPixel((p + d).X, (p + d).Y).A = 0 Then Return False
+        Next
+        Return True
+    End Function
 End Class

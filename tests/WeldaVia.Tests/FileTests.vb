@@ -539,6 +539,24 @@ Public Class FileTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub A_diagonal_hanging_wall_on_another_is_dropped_and_a_triangle_of_four_rows_cleared()
+        Dim tri = Function(type As Integer) New Object() {type, 0, 0, 1820, 0, "居間", 1, 7, 1, 1}
+        Dim plan = NewPlan(extra:={tri(5), tri(51), tri(51), New Object() {74, 1820, 910, 0, 0, 0, 0, 0, 1}, New Object() {74, 910, 455, 2730, 1365, 0, 0, 0, 1}})
+        Ui.Run(Sub()
+                   Dim f = OpenOnFloor1(plan)
+                   Assert.Equal({"1820,910-0,0"}, Board.Rows(74))
+                   ' A fourth row on the triangle, as a copied edge leaves it.
+                   Dim edge = Enumerable.Range(1, LineCount).First(Function(i) CadData(i, 0) = 51)
+                   LineCount += 1
+                   For j = 0 To 29 : CadData(LineCount, j) = CadData(edge, j) : Next
+                   Ui.Seen.Clear()
+                   App.Click(f.部屋整理ToolStripMenuItem)
+                   Assert.Contains("情報: 三角床に、不具合が生じていましたので、1 箇所、削除しました。", Said())
+                   Assert.Empty(Board.Rows(51))
+               End Sub)
+    End Sub
+
     ' ---- settings deleted, folders browsed ----
 
     <Fact>
